@@ -11,11 +11,12 @@ Module Logging
     ''' GetSystemTime fills the structure with UTC, so each log line carries local date and time
     ''' plus a UTC time.
     ''' </summary>
-    Private Declare Sub GetSystemTime Lib "kernel32" (ByRef lpSystemTime As T_SystemTime)
-    Private Declare Sub Sleep Lib "kernel32" (ByVal dwMilliseconds As Integer)
-    Private Declare Auto Function GetPrivateProfileString Lib "kernel32" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpDefault As String, ByVal lpReturnedString As System.Text.StringBuilder, ByVal nSize As UInteger, ByVal lpFileName As String) As Integer
-    Private Declare Auto Function GetPrivateProfileInt Lib "kernel32" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal nDefault As Integer, ByVal lpFileName As String) As Integer
-    Private Declare Auto Function WritePrivateProfileString Lib "kernel32" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpString As String, ByVal lpFileName As String) As Integer
+    Private Sub GetSystemTime(ByRef lpSystemTime As T_SystemTime)
+        Dim t As Date = Date.UtcNow
+        lpSystemTime.wYear = CShort(t.Year) : lpSystemTime.wMonth = CShort(t.Month) : lpSystemTime.wDayOfWeek = CShort(t.DayOfWeek)
+        lpSystemTime.wDay = CShort(t.Day) : lpSystemTime.wHour = CShort(t.Hour) : lpSystemTime.wMinute = CShort(t.Minute)
+        lpSystemTime.wSecond = CShort(t.Second) : lpSystemTime.wMilliseconds = CShort(t.Millisecond)
+    End Sub
 
     ''' <summary>
     ''' A line is written only when its level is at most this limit. With the default of 5, level 6

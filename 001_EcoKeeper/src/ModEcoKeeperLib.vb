@@ -9,18 +9,6 @@ Module ModEcoKeeperLib
 #Region "Win32API"
 
 
-    <DllImport("kernel32", CharSet:=CharSet.Auto, SetLastError:=True)> _
-    Private Function GetPrivateProfileString(<MarshalAs(UnmanagedType.LPTStr)> ByVal lpApplicationName As String, <MarshalAs(UnmanagedType.LPTStr)> ByVal lpKeyName As String, <MarshalAs(UnmanagedType.LPTStr)> ByVal lpDefault As String, <MarshalAs(UnmanagedType.LPTStr)> ByVal lpReturnedString As System.Text.StringBuilder, ByVal nSize As UInteger, <MarshalAs(UnmanagedType.LPTStr)> ByVal lpFileName As String) As Integer
-
-    End Function
-    <DllImport("kernel32", CharSet:=CharSet.Auto, SetLastError:=True)> _
-    Private Function GetPrivateProfileInt(<MarshalAs(UnmanagedType.LPTStr)> ByVal lpApplicationName As String, <MarshalAs(UnmanagedType.LPTStr)> ByVal lpKeyName As String, ByVal nDefault As Integer, <MarshalAs(UnmanagedType.LPTStr)> ByVal lpFileName As String) As Integer
-
-    End Function
-    <DllImport("kernel32", CharSet:=CharSet.Auto, SetLastError:=True)> _
-    Private Function WritePrivateProfileString(<MarshalAs(UnmanagedType.LPTStr)> ByVal lpApplicationName As String, <MarshalAs(UnmanagedType.LPTStr)> ByVal lpKeyName As String, <MarshalAs(UnmanagedType.LPTStr)> ByVal lpString As String, <MarshalAs(UnmanagedType.LPTStr)> ByVal lpFileName As String) As Integer
-
-    End Function
 #End Region
 
 #Region "定数宣言"

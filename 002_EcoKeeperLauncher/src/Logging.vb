@@ -84,24 +84,12 @@ Module Logging
 
 #Region "API Definition"
     ' function of API DEFINE
-    Private Declare Sub GetSystemTime Lib "kernel32" (ByRef lpSystemTime As T_SystemTime)
-    Private Declare Sub Sleep Lib "kernel32" (ByVal dwMilliseconds As Integer)
-
-    '(2) プロファイルから文字列を取得, expects VB6.0
-    Private Declare Auto Function GetPrivateProfileString Lib "kernel32" (ByVal lpApplicationName As String, _
-                        ByVal lpKeyName As String, ByVal lpDefault As String, _
-                        ByVal lpReturnedString As StringBuilder, ByVal nSize As UInt32, _
-                        ByVal lpFileName As String) As Integer
-
-    '(3) プロファイルから数値を取得, expects VB6.0
-    Private Declare Auto Function GetPrivateProfileInt Lib "kernel32" (ByVal lpApplicationName As String, _
-                            ByVal lpKeyName As String, ByVal nDefault As Integer, _
-                            ByVal lpFileName As String) As Integer
-
-    '(4) プロファイルに文字列を書き込む, expects VB6.0
-    Private Declare Auto Function WritePrivateProfileString Lib "kernel32" (ByVal lpApplicationName As String, _
-                          ByVal lpKeyName As String, ByVal lpString As String, _
-                          ByVal lpFileName As String) As Integer
+    Private Sub GetSystemTime(ByRef lpSystemTime As T_SystemTime)
+        Dim t As Date = Date.UtcNow
+        lpSystemTime.wYear = CShort(t.Year) : lpSystemTime.wMonth = CShort(t.Month) : lpSystemTime.wDayOfWeek = CShort(t.DayOfWeek)
+        lpSystemTime.wDay = CShort(t.Day) : lpSystemTime.wHour = CShort(t.Hour) : lpSystemTime.wMinute = CShort(t.Minute)
+        lpSystemTime.wSecond = CShort(t.Second) : lpSystemTime.wMilliseconds = CShort(t.Millisecond)
+    End Sub
 #End Region
 
 
