@@ -108,6 +108,7 @@ Partial Class FrmSplashScreen
         '
         'Timer1
         '
+        Me.Timer1.Enabled = True
         '
         'FrmSplashScreen
         '

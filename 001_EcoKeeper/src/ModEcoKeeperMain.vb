@@ -612,6 +612,7 @@ Module ModEcoKeeperMain
 
         '3/11 ---------------------------------------------------------------------------------------------------start
         G_SystemIniPath = My.Application.Info.DirectoryPath & "\" & GC_SystemIniName '20180511 KSP 測定器／System.ini EcoKerper.exeと同じディレクトリ
+        G_RootDir = DoGetIniString("SYSTEM", "ROOTDIR", G_RootDir, G_SystemIniPath)
         '3/11 ---------------------------------------------------------------------------------------------------end
 
         '***システムINIファイル名取得

@@ -10,10 +10,6 @@ Partial Public Class FrmMain
     Private LocPaperHeight As Integer
 
     ''' <summary>
-    ''' Raster operation passed to BitBlt for a straight source copy.
-    ''' </summary>
-    Private Const SRCCOPY As Integer = 13369376
-    ''' <summary>
     '''     ファイル拡張子
     ''' </summary>
     Private Const C_FILEEXT As String = ".JPG"
