@@ -181,10 +181,11 @@ Partial Public Class FrmMain
                     ' length.
                     MD = DateTime.DaysInMonth(dtTheDay.Year, dtTheDay.Month)       ' 月日数
 
-                    ' Only the power meter slot for this month is reset, and only once. The inner
+                    ' Both slots for this month are reset, and only once. The inner
                     ' loop then appends every day of the month into that same slot, so one slot
                     ' holds a whole month.
                     Call DoInitPowerMeterData(G_PowerMater_DataYear(iCountYear))
+                    Call DoInitEcoKeeperData(G_EcoKeeper_DataYear(iCountYear))
 
 
                     ' PowerMaterから Daily Data抽出

@@ -145,7 +145,7 @@ common_return:
             double_conv = ModExcelOut.G_XLS_Conventional_KW2
         End If
         ret_val = DoMakeExcelReport_PrepareValFormat1(intYYYY, intMM)
-        Call DoMakeDailyData(intAVGorMAX, double_conv, intGetMONTHDATANum, intDaysInMonth)
+        Call DoMakeDailyData(intAVGorMAX - 1, double_conv, intGetMONTHDATANum, intDaysInMonth)   ' 1:AVG 2:MAX -> 0:AVG 1:MAX
         '
         Return 0
     End Function
@@ -169,6 +169,7 @@ common_return:
             ' Each day's read refills G_EcoPowerMeter_1D, and its 24 hours are appended after the
             ' previous day's.
             int_readret = DoReadEcoPowerMeter(intYYYY, intMM, int_loop, intEcoPowerMeterNo)
+            If int_readret <> 0 Then Continue For ' a failed read leaves the last day read in G_EcoPowerMeter_1D
             For int_loop2 = 0 To 23
                 '
                 str_onehourdata = G_EcoPowerMeter_1D(int_loop2).DoRet1HourData(int_loop2)

@@ -377,6 +377,7 @@ Module ModLanguage
         G_MSG_Location = KSPDoGetIniString(strSEC, "LOCATION", G_MSG_Location, strFILEPath)
 
         G_MSG_READING_WAIT = KSPDoGetIniString(strSEC, "READING_WAIT", G_MSG_READING_WAIT, strFILEPath)
+        ModMessageMsg.Msg_E_003 = KSPDoGetIniString(strSEC, "MSG_E_003", ModMessageMsg.Msg_E_003, strFILEPath)
         G_MSG_CSVTRENDDATA_TITLE = KSPDoGetIniString(strSEC, "CSVTRENDTITLE", G_MSG_CSVTRENDDATA_TITLE, strFILEPath)
 
         'Graph文字を取得
