@@ -94,9 +94,9 @@ Module KSPBAS1
         KSPDoMakeCascadeDir2MakeFile(sFileFullPath)
     End Sub
 
-    ''' <summary>The program's folder, with no trailing separator.</summary>
+    ''' <summary>The folder of the program's exe, with no trailing separator.</summary>
     Public Function KSPMyAppDir() As String
-        Return System.Windows.Forms.Application.StartupPath.TrimEnd("\"c, "/"c)
+        Return Path.GetDirectoryName(GetType(KSPBAS1).Assembly.Location)
     End Function
 
     Public Sub KSPSetCurrentDirToMyAppDir()
