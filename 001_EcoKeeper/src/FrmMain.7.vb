@@ -107,6 +107,7 @@ Partial Public Class FrmMain
                 lblConnectSts.Text = C_DISPSTS_CONNECTING
             End If
 
+            If G_MonitorMode <> 0 Then Loc_MeasureDate = KSPBAS1.KSPToday2() : Loc_MeasureTime = KSPBAS1.KSPTime() ' stamped on receipt: monitor mode runs no send cycle
             ' An item without an 8-character date and a 6-character time is logged at error level
             ' and dropped, and the loop goes on with the next item.
             If Loc_MeasureDate.Length <> 8 Or Loc_MeasureTime.Length <> 6 Then

@@ -130,6 +130,7 @@ Public Class FrmOutExcel
         ' At most 31 days × 24 hours = 744 lines are added per read.
         For iCnt1 = 1 To iMaxDay
             iWork = DoReadEcoPowerMeter(intYYYY, intMM, iCnt1, intEcoPowerMeterNo)
+            If iWork <> 0 Then Continue For ' a failed read leaves the last day read in G_EcoPowerMeter_1D
             For iCnt2 = 0 To 23
 
                 Dim strMsg As String = G_EcoPowerMeter_1D(iCnt2).DoRet1HourData(iCnt2)

@@ -161,7 +161,7 @@ Public Class FrmSELECTEDCSVOUT
 
         ' Each row index nH is one stored line of the day's files. The same nH row is combined
         ' across the three file types.
-        For nH = 1 To 23
+        For nH = 1 To 24
             For i = 0 To C_NUMFILETYPE - 1
                 nC(i) = 1
                 ' Type 0 files give up to 11 fields and the power meter files give 5. The cap

@@ -42,7 +42,8 @@ Module ModAutoRun
         '
         product_name = Application.ProductName
         ret_val = ""
-        regkey = Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", True)
+        ' Created when absent (a fresh registry store under Mono), so the later set and delete find it.
+        regkey = Registry.CurrentUser.CreateSubKey("Software\Microsoft\Windows\CurrentVersion\Run")
         ' GetValue returns Nothing when no entry exists, so callers can get Nothing rather than an
         ' empty string.
         ret_val = DirectCast(regkey.GetValue(product_name), String)

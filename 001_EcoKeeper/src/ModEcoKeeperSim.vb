@@ -252,7 +252,7 @@ Module ModEcoKeeperSim
                         sCH02 = sGOUKINO & "$RD00210000000099" & sGOUKINO & "$RD0022000099"
                     End If
                 End If
-                sRET1 = sCH02
+                sRET1 = sCH02.Insert(17, New String("0"c, 28))     ' block 1 is ten words (D100 x 10), as DoRetPanaPowerMeterData reads
 
             Case Else
                 ' Both fields are 8-digit hex words built from the clock and the unit number.

@@ -36,8 +36,6 @@ Module ModShutdown
         CloseHandle(hToken)
     End Sub
     'Win95/98/NT お かまいなしに 力ずくで 終了/再起動
-    Public Declare Function ExitWindowsEx Lib "user32.dll" ( _
-    ByVal uFlags As ExitWindows, ByVal dwReason As Integer) As Boolean
     'パソコンをシャットダウンする（省電力モードへ移行する）
     Public Sub DoShutdown()
         AdjustToken() '「使用可能なシステムシャットダウン特権がありません。WSH」のエラーを回避する

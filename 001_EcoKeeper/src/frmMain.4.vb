@@ -160,7 +160,6 @@ Partial Public Class FrmMain
                         G_EcoKeeperSndPnt = 0
                     Else
                         Loc_SendSequence = Loc_SendSequence - 1
-                        G_EcoKeeperSndPnt = G_EcoKeeperSndPnt + 1
                     End If
                 Else
                     Loc_SendSequence = Loc_SendSequence + 1
@@ -508,7 +507,7 @@ Partial Public Class FrmMain
             Dim image As Bitmap
             image = New Bitmap(Me.Width(), Me.Height())
             Me.DrawToBitmap(image, New System.Drawing.Rectangle(0, 0, Me.Width, Me.Height()))
-            image.Save(sMyFullName, System.Drawing.Imaging.ImageFormat.Jpeg)
+            image.Save(System.IO.Path.GetFullPath(sMyFullName), System.Drawing.Imaging.ImageFormat.Jpeg)
             image.Dispose()
             sMyFullName = sMyFullName + vbCrLf + G_MSG_COMMON_SAVEOK
             MsgBox(sMyFullName, , "JPGファイルの保存")

@@ -112,7 +112,7 @@ Module ModProcess
 
             Dim p As New System.Diagnostics.ProcessStartInfo()
 
-            p.FileName = sProcName
+            p.FileName = sProcName.Trim(""""c)     ' ModFTPUpload quotes the path: Mono's Process.Start takes no quotes
             ' sArg is passed as given, so it may hold several arguments.
             p.Arguments = sArg
 

@@ -1,0 +1,257 @@
+Imports System.Diagnostics
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Reflection
+Imports System.Text
+Imports System.Threading
+Imports EcoKeeper
+
+' Mail and FTP through the stand-ins of SendMail.exe and WinSCP.exe (stubs/), against servers on
+' loopback (Debian's python3: smtpd, pyftpdlib), and the auto end / auto reboot of the running program.
+Public Class MailFtpTests
+    Implements IDisposable
+
+    Private ReadOnly Loc_Dir As String = Path.Combine(Path.GetTempPath(), "mailftptest_" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly Loc_ExeDir As String = AppDomain.CurrentDomain.BaseDirectory    ' EcoKeeper.exe's folder
+    Private ReadOnly Loc_MyPath As String = KSPMyAppDir()       ' G_MyPath of the program started here
+    Private ReadOnly Loc_RebootLog As String = Path.Combine(Loc_ExeDir, "ExitWindowsEx.log")
+    ' Module state the tests change, put back in Dispose.
+    Private ReadOnly Loc_Fields() As FieldInfo = GetType(ModFTPUpload).GetFields().Concat(GetType(ModMailBaseInf).GetFields()).Concat(GetType(ModIF).GetFields()).Concat(
+        {"G_MyPath", "G_SystemIniPath", "G_AutoEndHour", "G_AutoEndMinu", "G_AutoEndLastExeDate", "G_AutoRebootHour", "G_AutoRebootMinu", "G_AutoRebootLastExeDate"}.
+        Select(Function(s) GetType(ModEcoKeeperMain).GetField(s))).Where(Function(f) Not f.IsLiteral).ToArray()
+    Private ReadOnly Loc_Values() As Object = Loc_Fields.Select(Function(f) f.GetValue(Nothing)).ToArray()
+    Private ReadOnly Loc_SendTo() As String = CType(G_SendTo.Clone(), String())
+    Private Loc_Server As Process
+    Private Loc_Port As Integer
+
+    Public Sub New()
+        Directory.CreateDirectory(Loc_Dir)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If Loc_Server IsNot Nothing Then Loc_Server.Kill() : Loc_Server.WaitForExit()
+        For i As Integer = 0 To Loc_Fields.Length - 1
+            Loc_Fields(i).SetValue(Nothing, Loc_Values(i))
+        Next
+        Array.Copy(Loc_SendTo, G_SendTo, Loc_SendTo.Length)
+        For Each s As String In {"FTP.INI", "upload.txt", "ENDREBOOT.ini"}
+            File.Delete(Path.Combine(Loc_MyPath, s))
+        Next
+        File.Delete(Loc_RebootLog)
+        Directory.Delete(Loc_Dir, True)
+    End Sub
+
+    ' Starts /usr/bin/python3 with the arguments ({0}: a free loopback port) and waits until it listens.
+    Private Sub StartServer(ByVal sArgs As String)
+        Dim l As New TcpListener(IPAddress.Loopback, 0)
+        l.Start() : Loc_Port = CType(l.LocalEndpoint, IPEndPoint).Port : l.Stop()
+        Dim psi As New ProcessStartInfo("/usr/bin/python3", "-W ignore " & String.Format(sArgs, Loc_Port))
+        psi.UseShellExecute = False : psi.RedirectStandardError = True : psi.RedirectStandardOutput = True
+        Loc_Server = Process.Start(psi)
+        Loc_Server.BeginErrorReadLine() : Loc_Server.BeginOutputReadLine()
+        Assert.True(WaitFor(Function()
+                                Try
+                                    Using c As New TcpClient("127.0.0.1", Loc_Port)
+                                    End Using
+                                    Return True
+                                Catch ex As SocketException
+                                    Return False
+                                End Try
+                            End Function))
+    End Sub
+
+    Private Shared Function WaitFor(ByVal f As Func(Of Boolean)) As Boolean
+        Dim limit As Date = Now.AddSeconds(30)
+        While Not f() AndAlso Now < limit
+            Thread.Sleep(100)
+        End While
+        Return f()
+    End Function
+
+    ' A time set to the present minute must still be it when the program checks it a few seconds on.
+    Private Shared Function NowAwayFromMinuteEnd() As Date
+        If Now.Second > 45 Then Thread.Sleep((61 - Now.Second) * 1000)
+        Return Now
+    End Function
+
+    Private Sub WriteMyPathIni(ByVal sName As String, ByVal ParamArray sLines() As String)
+        File.WriteAllLines(Path.Combine(Loc_MyPath, sName), sLines)
+    End Sub
+
+    ' The program's own start (as in StartTests) on an STA thread; returns when FrmMain's timers run.
+    Private Shared Function StartProgram(ByRef t As Thread) As FrmMain
+        Dim app As New EcoKeeper.My.MyApplication()
+        t = New Thread(Sub() app.Run(New String() {}))
+        t.SetApartmentState(ApartmentState.STA)
+        t.Start()
+        Dim frm As FrmMain = Nothing
+        Assert.True(WaitFor(Function()
+                                frm = app.OpenForms.OfType(Of FrmMain)().FirstOrDefault(Function(f) f.Visible)
+                                Return frm IsNot Nothing AndAlso frm.IsHandleCreated AndAlso CBool(frm.Invoke(Function() frm.TimDispDayTime.Enabled))
+                            End Function))
+        Return frm
+    End Function
+
+    Private Shared Sub CloseProgram(ByVal frm As FrmMain, ByVal t As Thread)
+        If t.IsAlive Then frm.Invoke(Sub() frm.Close())
+        Assert.True(t.Join(30000))
+    End Sub
+
+    ' TimDispDayTime checks the end / reboot times every 45th tick: its next tick is made the 45th.
+    Private Shared Sub CheckEndOrRebootOnNextTick(ByVal frm As FrmMain)
+        frm.Invoke(Sub() GetType(FrmMain).GetField("Loc_TimeOutCounter2", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(frm, 1))
+    End Sub
+
+    ' The data folder: a file at its top and a day file in a subfolder; the FTP server's root beside it.
+    Private Function MakeDataAndFtpServer() As String
+        Directory.CreateDirectory(Path.Combine(Loc_Dir, "data/2024/00"))
+        Directory.CreateDirectory(Path.Combine(Loc_Dir, "srv"))
+        File.WriteAllText(Path.Combine(Loc_Dir, "data/a.txt"), "a")
+        File.WriteAllText(Path.Combine(Loc_Dir, "data/2024/00/20240205.TXT"), "day")
+        StartServer("-m pyftpdlib -i 127.0.0.1 -p {0} -w -u user -P pass -d " & Path.Combine(Loc_Dir, "srv"))
+        Return Path.Combine(Loc_Dir, "srv/")
+    End Function
+
+    Private Shared Function Uploaded(ByVal sSrv As String) As Boolean
+        Return File.Exists(sSrv & "a.txt") AndAlso File.Exists(sSrv & "2024/00/20240205.TXT") AndAlso File.ReadAllText(sSrv & "2024/00/20240205.TXT") = "day"
+    End Function
+
+    <Fact>
+    Public Sub MailBaseSettingsAndRecipientsAreSavedByTheirDialogsAndReadBack()
+        ' Both dialogs are behind the BUNRUI9 licence check, which the trial fails: opened directly.
+        G_MyPath = Loc_Dir : G_SystemIniPath = Path.Combine(Loc_Dir, "System.ini")
+        Using frm As New FrmMailBaseInfSet
+            frm.Show()
+            frm.tbxSMTPHOST.Text = "127.0.0.1:2525" : frm.cmbSMTPPort.SelectedIndex = 3
+            frm.tbxSMTPUSER.Text = "user" : frm.tbxSMTPPASS.Text = "pass" : frm.tbxFROMMAILADR01.Text = " from@example.com"
+            frm.btnOK.PerformClick()
+        End Using
+        Using frm As New FrmSENDTO
+            frm.Show()
+            frm.txtSendTo01.Text = "a@example.com" : frm.txtSendTo03.Text = " b@example.com "
+            frm.btnOK.PerformClick()
+        End Using
+        G_SendFrSMTP = "" : G_SendFrSMTPPORT = 0 : G_FromUser = "" : G_FromPassword = "" : G_FromMailAdr = ""
+        Array.Clear(G_SendTo, 0, G_SendTo.Length)
+        DoReadMailBaseInf()
+        DoInitMailDefault2()
+        Assert.Equal({"127.0.0.1:2525", "user", "pass", "from@example.com"}, {G_SendFrSMTP, G_FromUser, G_FromPassword, G_FromMailAdr})
+        Assert.Equal(3, G_SendFrSMTPPORT)
+        Assert.Equal("a@example.com,b@example.com", DoRetMailSendTo())
+    End Sub
+
+    <Fact>
+    Public Sub TestMailIsDeliveredBySendMailToTheLoopbackSmtpServer()
+        ' The trial refuses mail (ModMail's mail licence check): the test begins below that check,
+        ' with the start of SendMail.exe and the arguments that DoSendMailProcedure makes.
+        Dim sMail As String = Path.Combine(Loc_Dir, "mail.txt")
+        StartServer("-c ""import smtpd,asyncore,sys;S=type('S',(smtpd.SMTPServer,),{{'process_message':lambda s,p,f,r,d,**k:(open(sys.argv[2],'ab').write(d),None)[1]}});S(('127.0.0.1',int(sys.argv[1])),None);asyncore.loop()"" {0} " & sMail)
+        File.Copy(Path.Combine(Loc_ExeDir, "SendMail.exe"), Path.Combine(Loc_Dir, "SendMail.exe"))
+        G_MyPath = Loc_Dir
+        G_SendFrSMTP = "127.0.0.1:" & Loc_Port : G_SendFrSMTPPORT = 0
+        G_FromUser = "user" : G_FromPassword = "pass" : G_FromMailAdr = "from@example.com"
+        DoSaveMailBaseInf()
+        For i As Integer = 1 To 8
+            G_SendTo(i) = ""
+        Next
+        G_SendTo(1) = "a@example.com" : G_SendTo(3) = "b@example.com"
+        Dim sArgs As String = """BRIVINO2017"" """ & DoRetMailSendTo() & """ ""【テストメール】,送信テストを行います。"""
+        Assert.Equal("0000", modProcess.DoExecProc5MULTIRedirect(G_MyPath & "\SendMail.exe", sArgs))
+        Dim sData As String = File.ReadAllText(sMail)
+        Assert.Contains("From: from@example.com", sData)
+        Assert.Contains("To: a@example.com, b@example.com", sData)
+        Assert.Contains(Convert.ToBase64String(Encoding.UTF8.GetBytes("送信テストを行います。")), sData)
+
+        ' No server: the test mail dialog must get a failure, i.e. anything but "0000".
+        Loc_Server.Kill() : Loc_Server.WaitForExit() : Loc_Server = Nothing
+        Dim sRet As String = modProcess.DoExecProc5MULTIRedirect(G_MyPath & "\SendMail.exe", sArgs)
+        Assert.NotEqual("0000", sRet)
+        Assert.NotEqual("", sRet)
+    End Sub
+
+    <Fact>
+    Public Sub FtpSettingsAreSavedByTheirDialogAndReadBack()
+        G_MyPath = Loc_Dir
+        Using frm As New FrmFTPSet
+            frm.Show()
+            frm.txtHostName.Text = "127.0.0.1:2121" : frm.txtUserID.Text = "user" : frm.txtPassword.Text = "pass"
+            frm.txtServerDir.Text = "up/data" : frm.chkTimeAutoExe.Checked = True
+            frm.txtHour.Text = "23" : frm.txtMinute.Text = "5"
+            frm.btnOK.PerformClick()
+        End Using
+        Assert.Equal(1, ModIF.G_IF_SUBFORMRESULT)
+        G_FTP_HostName = "" : G_FTP_UserID = "" : G_FTP_Password = "" : G_FTP_HostDir = ""
+        G_FTP_AutoWithTime = 0 : G_FTP_AutoHour = 0 : G_FTP_AutoMinu = 0
+        DoReadFTPInf()
+        Assert.Equal({"127.0.0.1:2121", "user", "pass", "up/data"}, {G_FTP_HostName, G_FTP_UserID, G_FTP_Password, G_FTP_HostDir})
+        Assert.Equal({1, 23, 5}, {G_FTP_AutoWithTime, G_FTP_AutoHour, G_FTP_AutoMinu})
+    End Sub
+
+    <Fact>
+    Public Sub FtpDialogsTestRequestUploadsTheDataFolder()
+        Dim sSrv As String = MakeDataAndFtpServer()
+        WriteMyPathIni("FTP.INI", "[FTP]", "LOCALFOLDER=" & Path.Combine(Loc_Dir, "data"), "WINSCPEXE=" & Path.Combine(Loc_ExeDir, "WinSCP.exe"))
+        Dim t As Thread = Nothing
+        Dim frm As FrmMain = StartProgram(t)
+        Try
+            ' 基本設定 ▸ FTP基本設定 (licence BUNRUI1, which the trial has), then the dialog's test button.
+            frm.BeginInvoke(Sub() frm.FTP基本設定ToolStripMenuItem.PerformClick())
+            Dim dlg As FrmFTPSet = Nothing
+            Assert.True(WaitFor(Function()
+                                    dlg = CType(frm.Invoke(Function() System.Windows.Forms.Application.OpenForms.OfType(Of FrmFTPSet)().FirstOrDefault()), FrmFTPSet)
+                                    Return dlg IsNot Nothing AndAlso dlg.IsHandleCreated
+                                End Function))
+            dlg.Invoke(Sub()
+                           dlg.txtHostName.Text = "127.0.0.1:" & Loc_Port : dlg.txtUserID.Text = "user" : dlg.txtPassword.Text = "pass"
+                           dlg.btnTESTUpload.PerformClick()
+                       End Sub)
+            Assert.True(WaitFor(Function() Uploaded(sSrv)))
+        Finally
+            CloseProgram(frm, t)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub FtpUploadRunsAtTheDailyTime()
+        Dim sSrv As String = MakeDataAndFtpServer()
+        Dim d As Date = NowAwayFromMinuteEnd()
+        WriteMyPathIni("FTP.INI", "[FTP]", "HOSTNAME=127.0.0.1:" & Loc_Port, "USERID=user", "PASSWORD=pass",
+                    "LOCALFOLDER=" & Path.Combine(Loc_Dir, "data"), "WINSCPEXE=" & Path.Combine(Loc_ExeDir, "WinSCP.exe"),
+                    "AUTOWITHTIME=1", "AUTOHOUR=" & d.Hour, "AUTOMINUTE=" & d.Minute)
+        Dim t As Thread = Nothing
+        Dim frm As FrmMain = StartProgram(t)
+        Try
+            Assert.True(WaitFor(Function() Uploaded(sSrv)))
+        Finally
+            CloseProgram(frm, t)
+        End Try
+        Assert.Contains("AUTODONEDATE=" & d.ToString("yyyyMMdd"), File.ReadAllText(Path.Combine(Loc_MyPath, "FTP.INI")))
+    End Sub
+
+    <Fact>
+    Public Sub AutoEndClosesTheProgramAtItsTime()
+        Dim d As Date = NowAwayFromMinuteEnd()
+        WriteMyPathIni("ENDREBOOT.ini", "[AUTOEND&REBOOT]", "AUTOENDHOUR=" & d.Hour, "AUTOENDMINU=" & d.Minute)
+        Dim t As Thread = Nothing
+        Dim frm As FrmMain = StartProgram(t)
+        CheckEndOrRebootOnNextTick(frm)
+        Assert.True(t.Join(10000))
+        Assert.Contains("AUTOENDEXECDATE=" & d.ToString("yyyyMMdd"), File.ReadAllText(Path.Combine(Loc_MyPath, "ENDREBOOT.ini")))
+    End Sub
+
+    <Fact>
+    Public Sub AutoRebootReachesTheExitWindowsExStandIn()
+        Dim d As Date = NowAwayFromMinuteEnd()
+        WriteMyPathIni("ENDREBOOT.ini", "[AUTOEND&REBOOT]", "AUTOREBOOTHOUR=" & d.Hour, "AUTOREBOOTMINU=" & d.Minute)
+        Dim t As Thread = Nothing
+        Dim frm As FrmMain = StartProgram(t)
+        Try
+            CheckEndOrRebootOnNextTick(frm)
+            Assert.True(WaitFor(Function() File.Exists(Loc_RebootLog)))
+        Finally
+            CloseProgram(frm, t)
+        End Try
+        Assert.Contains(" uFlags=6 ", File.ReadAllText(Loc_RebootLog))     ' EWX_FORCE Or EWX_REBOOT
+    End Sub
+
+End Class
