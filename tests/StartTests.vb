@@ -17,9 +17,10 @@ Public Class StartTests
             Thread.Sleep(200)
         End While
         Dim frm As FrmMain = app.OpenForms.OfType(Of FrmMain)().First(Function(f) f.Visible)
-        Dim title As String = CStr(frm.Invoke(Function() frm.Text))
-        Dim header As String = CStr(frm.Invoke(Function() frm.DataGridView1.Columns(0).HeaderText))
-        frm.Invoke(Sub() frm.Close())
+        Dim title As String = CStr(frm.EndInvoke(frm.BeginInvoke(Function() frm.Text)))
+        Dim header As String = CStr(frm.EndInvoke(frm.BeginInvoke(Function() frm.DataGridView1.Columns(0).HeaderText)))
+        ' BeginInvoke, not Invoke: under Mono, Invoke on this window runs on the calling thread.
+        frm.EndInvoke(frm.BeginInvoke(Sub() frm.Close()))
         Assert.True(t.Join(30000))
         Assert.Equal(G_MSG_GRAPHTTL01, G_DispGraphName)
         Assert.Equal(4, clGlaph.DoGetGraphType())
