@@ -1,6 +1,5 @@
 Imports System.Drawing
 Imports System.Reflection
-Imports System.Threading
 Imports System.Windows.Forms
 Imports DeviceStandIn
 Imports EcoKeeper
@@ -12,9 +11,7 @@ Imports EcoKeeper
 Public Class DeviceTests
     Implements IDisposable
 
-    Private ReadOnly Loc_ExeDir As String = Path.GetDirectoryName(GetType(FrmMain).Assembly.Location)
     Private ReadOnly Loc_Dir As String = Path.Combine(Path.GetTempPath(), "devtest_" & Guid.NewGuid().ToString("N"))
-    Private ReadOnly Loc_Ini As New Dictionary(Of String, Byte())
     Private ReadOnly Loc_Dev As New Devices()
     Private ReadOnly Loc_Port As Integer = Loc_Dev.DoStartTcp(0)
     Private ReadOnly Loc_UdpPort As Integer
@@ -22,9 +19,7 @@ Public Class DeviceTests
 
     Public Sub New()
         Directory.CreateDirectory(Loc_Dir)
-        For Each f In DoIniFiles()
-            Loc_Ini(f) = File.ReadAllBytes(f)
-        Next
+        DoSaveIni()
         Using u As New Net.Sockets.UdpClient(0)
             Loc_UdpPort = CType(u.Client.LocalEndPoint, Net.IPEndPoint).Port
         End Using
@@ -32,20 +27,14 @@ Public Class DeviceTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Loc_Dev.Dispose()
-        For Each f In DoIniFiles()
-            If Loc_Ini.ContainsKey(f) Then File.WriteAllBytes(f, Loc_Ini(f)) Else File.Delete(f)
-        Next
+        DoEnd()
         G_MonitorMode = 0 : G_EcoKeeperSimMode = 0 : G_TCP_SWITCH = False : G_PowerMeter_Select = 0 : G_SENDPROCCycle = 30
         Directory.Delete(Loc_Dir, True)
     End Sub
 
-    Private Function DoIniFiles() As IEnumerable(Of String)
-        Return Directory.GetFiles(Loc_ExeDir).Where(Function(f) f.ToUpper().EndsWith(".INI"))
-    End Function
-
     ''' <summary>This program's settings: data under the temp folder, TCP to the stand-in.</summary>
     Private Sub DoSettings(Optional ByVal sSim As String = "0", Optional ByVal sMonitor As String = "0", Optional ByVal sEco As String = "")
-        DoWriteSettings(Loc_ExeDir, Loc_Dir, "[SIMULATION]" & vbLf & "SIMULATION=" & sSim & vbLf & "[ONLINE]" & vbLf & "MODE=0" & vbLf &
+        DoWriteSettings(G_ExeDir, Loc_Dir, "[SIMULATION]" & vbLf & "SIMULATION=" & sSim & vbLf & "[ONLINE]" & vbLf & "MODE=0" & vbLf &
                         "[UDP]" & vbLf & "SENDUSE=0" & vbLf & "RECVPORT=" & Loc_UdpPort & vbLf,
                         If(sEco <> "", sEco, "[Ch]" & vbLf & "BRName01=1" & vbLf & "BRPM101=2" & vbLf & "BRPM201=3" & vbLf & "[POWERMETER]" & vbLf & "SELECT=0" & vbLf),
                         sMonitor)
@@ -59,80 +48,23 @@ Public Class DeviceTests
                           "[COMSELECT]" & vbLf & "COM_TCP=1" & vbLf & "[TCPIP]" & vbLf & "IPADR=127.0.0.1" & vbLf & "PORTNO=" & Loc_Port & vbLf)
     End Sub
 
-    ''' <summary>
-    ''' Starts the program as EcoKeeper.exe does (splash, settings, main window) on its own thread,
-    ''' waits for its start-up tick, runs act on the main window and closes it.
-    ''' </summary>
+    ''' <summary>Starts the program as EcoKeeper.exe does (ProgramRun), runs act on the main window and ends it.</summary>
     Private Sub DoRun(ByVal act As Action(Of FrmMain))
         G_EcoKeeperData_Today = "" : G_PowerMetrData_Today = ""     ' day-file caches of an earlier run
-        Dim app As New EcoKeeper.My.MyApplication()
-        Dim t As New Thread(Sub() app.Run(New String() {}))
-        t.SetApartmentState(ApartmentState.STA)
-        t.Start()
-        Dim frm As FrmMain = Nothing
-        WaitFor(Function()
-                    frm = Application.OpenForms.OfType(Of FrmMain)().FirstOrDefault()
-                    Return frm IsNot Nothing AndAlso frm.IsHandleCreated AndAlso UI(frm, Function() frm.tmrRawDataProc.Enabled) AndAlso
-                           Not Application.OpenForms.OfType(Of FrmSplashScreen)().Any()      ' closing the window before the splash hangs the run
-                End Function)
+        DoStart(30)
         Try
-            act(frm)
+            act(G_Main)
         Finally
-            UI(frm, Sub() frm.Close())
-            Assert.True(t.Join(30000))
+            DoQuit()
         End Try
     End Sub
 
     ''' <summary>Goes online through the menu; the send timer ticks every 250 ms instead of every second.</summary>
     Private Shared Sub DoOnline(ByVal frm As FrmMain)
-        UI(frm, Sub()
-                    frm.オンラインToolStripMenuItem1.PerformClick()
-                    frm.tmrSendCommand.Interval = 250
-                End Sub)
-    End Sub
-
-    ''' <summary>
-    ''' Runs on the program's window thread. Mono runs Invoke in place for this window (its handle
-    ''' records no creating thread), while BeginInvoke goes to the window's thread.
-    ''' </summary>
-    Private Shared Function UI(Of T)(ByVal frm As Control, ByVal f As Func(Of T)) As T
-        Return CType(frm.EndInvoke(frm.BeginInvoke(f)), T)
-    End Function
-
-    Private Shared Sub UI(ByVal frm As Control, ByVal a As Action)
-        frm.EndInvoke(frm.BeginInvoke(a))
-    End Sub
-
-    Private Shared Function DoForm(Of T As Form)() As T
-        Dim frm As T = Nothing
-        WaitFor(Function()
-                    frm = Application.OpenForms.OfType(Of T)().FirstOrDefault()
-                    Return frm IsNot Nothing AndAlso frm.IsHandleCreated
-                End Function)
-        Return frm
-    End Function
-
-    ''' <summary>Answers the message box the program shows next.</summary>
-    Private Shared Sub DoAnswer(ByVal frm As FrmMain, ByVal res As DialogResult)
-        Dim box As Form = Nothing
-        WaitFor(Function()
-                    box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm" AndAlso f.IsHandleCreated)
-                    Return box IsNot Nothing
-                End Function)
-        UI(frm, Sub() box.DialogResult = res)
-        WaitFor(Function() Not Application.OpenForms.Cast(Of Form)().Contains(box))
-    End Sub
-
-    Private Shared Sub WaitFor(ByVal cond As Func(Of Boolean))
-        Dim limit As Date = Now.AddSeconds(30)
-        Do
-            Try
-                If cond() Then Exit Do
-            Catch ex As InvalidOperationException     ' the form list changed while being read
-            End Try
-            Assert.True(Now < limit, "timed out")
-            Thread.Sleep(100)
-        Loop
+        UI(Sub()
+               frm.オンラインToolStripMenuItem1.PerformClick()
+               frm.tmrSendCommand.Interval = 250
+           End Sub)
     End Sub
 
     ''' <summary>The first line of today's file in a device folder (00 controller, 01 and 02 meters), or "".</summary>
@@ -153,17 +85,17 @@ Public Class DeviceTests
                   Dim lit As New HashSet(Of String)
                   DoOnline(frm)
                   WaitFor(Function()
-                              UI(frm, Sub()
-                                          For Each l In {frm.lblSND1, frm.lblRCV1, frm.lblSND2, frm.lblRCV2}
-                                              If l.ForeColor <> Color.White AndAlso l.ForeColor <> Color.FromArgb(160, 160, 160) Then lit.Add(l.Name)
-                                          Next
-                                      End Sub)
+                              UI(Sub()
+                                     For Each l In {frm.lblSND1, frm.lblRCV1, frm.lblSND2, frm.lblRCV2}
+                                         If l.ForeColor <> Color.White AndAlso l.ForeColor <> Color.FromArgb(160, 160, 160) Then lit.Add(l.Name)
+                                     Next
+                                 End Sub)
                               Return lit.Count = 4 AndAlso DoDayLine("00") <> "" AndAlso DoDayLine("01") <> "" AndAlso DoDayLine("02") <> "" AndAlso
-                                     UI(frm, Function() CStr(frm.DataGridView1.Rows(0).Cells(6).Value) <> "" AndAlso clGlaph.ataiY(1, 0) = 12.34)
+                                     UI(Function() CStr(frm.DataGridView1.Rows(0).Cells(6).Value) <> "" AndAlso clGlaph.ataiY(1, 0) = 12.34)
                           End Function)
-                  Assert.Equal({"12.34", "500.0", "25.3"}, UI(frm, Function() {CStr(frm.DataGridView1.Rows(0).Cells(2).Value), CStr(frm.DataGridView1.Rows(0).Cells(3).Value), CStr(frm.DataGridView1.Rows(0).Cells(6).Value)}))
-                  Assert.Equal({G_EcoKeeperActBackColor_ON, G_EcoKeeperAlmBackColor_ON}, UI(frm, Function() {frm.lblPOMP1.BackColor, frm.lblEcoKeeperAlarm.BackColor}))
-                  Assert.Equal("Connecting", UI(frm, Function() frm.lblConnectSts.Text))
+                  Assert.Equal({"12.34", "500.0", "25.3"}, UI(Function() {CStr(frm.DataGridView1.Rows(0).Cells(2).Value), CStr(frm.DataGridView1.Rows(0).Cells(3).Value), CStr(frm.DataGridView1.Rows(0).Cells(6).Value)}))
+                  Assert.Equal({G_EcoKeeperActBackColor_ON, G_EcoKeeperAlmBackColor_ON}, UI(Function() {frm.lblPOMP1.BackColor, frm.lblEcoKeeperAlarm.BackColor}))
+                  Assert.Equal("Connecting", UI(Function() frm.lblConnectSts.Text))
               End Sub)
         Assert.Contains(",02,12.34,500.0,", DoDayLine("01"))
         Assert.Contains(",03,", DoDayLine("02"))
@@ -191,7 +123,7 @@ Public Class DeviceTests
         DoRun(Sub(frm)
                   DoOnline(frm)
                   WaitFor(Function() DoDayLine("00") <> "" AndAlso DoDayLine("01") <> "" AndAlso DoDayLine("02") <> "" AndAlso
-                                     UI(frm, Function() CStr(frm.DataGridView1.Rows(0).Cells(2).Value)) = "5.12")
+                                     UI(Function() CStr(frm.DataGridView1.Rows(0).Cells(2).Value)) = "5.12")
               End Sub)
         Assert.Contains(",02,5.12,2.6,", DoDayLine("01"))
         Assert.Contains(",03,", DoDayLine("02"))
@@ -202,21 +134,16 @@ Public Class DeviceTests
     Public Sub ParameterAndValueSetReachTheDeviceMemory()
         DoSettings()
         DoRun(Sub(frm)
-                  frm.BeginInvoke(Sub() frm.TCPIP設定ToolStripMenuItem.PerformClick())
-                  Dim para As FrmEcoKeeperParameter = DoForm(Of FrmEcoKeeperParameter)()
-                  UI(frm, Sub()
-                              para.txtItem01.Text = "35.5" : para.txtItem02.Text = "55"
-                              frm.BeginInvoke(Sub() para.CmdSubmit.PerformClick())
-                          End Sub)
-                  DoAnswer(frm, DialogResult.Yes)
-                  frm.BeginInvoke(Sub() frm.EcoPowerMeter値セットToolStripMenuItem2.PerformClick())
-                  Dim ope As FrmEcoPowerMeterOpe = DoForm(Of FrmEcoPowerMeterOpe)()
-                  UI(frm, Sub()
-                              ope.txtPMMsNo.Text = "2" : ope.txtDataRegister.Text = "123456"     ' preset D100: energy, 2 words
-                              frm.BeginInvoke(Sub() ope.btnStartWrite.PerformClick())
-                          End Sub)
-                  DoAnswer(frm, DialogResult.Yes)
-                  DoAnswer(frm, DialogResult.OK)
+                  Dim para As FrmEcoKeeperParameter = Open(Of FrmEcoKeeperParameter)(AddressOf frm.TCPIP設定ToolStripMenuItem.PerformClick)
+                  UI(Sub()
+                         para.txtItem01.Text = "35.5" : para.txtItem02.Text = "55"
+                     End Sub)
+                  MsgText(AddressOf para.CmdSubmit.PerformClick, DialogResult.Yes)
+                  Dim ope As FrmEcoPowerMeterOpe = Open(Of FrmEcoPowerMeterOpe)(AddressOf frm.EcoPowerMeter値セットToolStripMenuItem2.PerformClick)
+                  UI(Sub()
+                         ope.txtPMMsNo.Text = "2" : ope.txtDataRegister.Text = "123456"     ' preset D100: energy, 2 words
+                     End Sub)
+                  MsgText(AddressOf ope.btnStartWrite.PerformClick, DialogResult.Yes, DialogResult.OK)
                   WaitFor(Function() Loc_Dev.Log.Contains("DM:1 W860x16") AndAlso Loc_Dev.Log.Contains("D:2 W100x2"))
               End Sub)
         Dim dm As Integer() = Loc_Dev.Regs("DM", 1)
@@ -228,20 +155,19 @@ Public Class DeviceTests
     Public Sub TestConsoleReadsEachDevice()
         DoSettings()
         DoRun(Sub(frm)
-                  UI(frm, Sub() GetType(FrmMain).GetMethod("FrmMain_KeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, {frm, New KeyEventArgs(Keys.Control Or Keys.Shift Or Keys.A)}))
-                  Dim con As frmCOM = DoForm(Of frmCOM)()
-                  UI(frm, Sub()
-                              con.txtGOUKINo.Text = "2" : con.btnEcoPowerMeterReadVar.PerformClick()
-                              con.txtGOUKINo.Text = "3" : con.btnEcoPowerMeterReadVar2.PerformClick()
-                              con.txtGOUKINo.Text = "1" : con.txtStartCH.Text = "2000" : con.txtNumCH.Text = "62" : con.btnEcoKeeperReadVar.PerformClick()
-                              con.txtStartCH.Text = "8" : con.txtNumCH.Text = "1" : con.btnReadVarC0.PerformClick()
-                          End Sub)
+                  Dim con As frmCOM = Open(Of frmCOM)(Sub() GetType(FrmMain).GetMethod("FrmMain_KeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, {frm, New KeyEventArgs(Keys.Control Or Keys.Shift Or Keys.A)}))
+                  UI(Sub()
+                         con.txtGOUKINo.Text = "2" : con.btnEcoPowerMeterReadVar.PerformClick()
+                         con.txtGOUKINo.Text = "3" : con.btnEcoPowerMeterReadVar2.PerformClick()
+                         con.txtGOUKINo.Text = "1" : con.txtStartCH.Text = "2000" : con.txtNumCH.Text = "62" : con.btnEcoKeeperReadVar.PerformClick()
+                         con.txtStartCH.Text = "8" : con.txtNumCH.Text = "1" : con.btnReadVarC0.PerformClick()
+                     End Sub)
                   ' Each reply as received (RECV:), STX shown as <2>.
                   WaitFor(Function()
-                              Dim sShown As String = UI(frm, Function() String.Join(vbLf, con.ListBox1.Items.Cast(Of Object)()))
+                              Dim sShown As String = UI(Function() String.Join(vbLf, con.ListBox1.Items.Cast(Of Object)()))
                               Return {"%02$RD", "%03$RD", "@01FA00", "<2>01000001010000"}.All(Function(h) sShown.Contains(h))
                           End Function)
-                  UI(frm, Sub() con.Close())
+                  UI(Sub() con.Close())
               End Sub)
         Assert.Equal({"D:2 R100x10", "D:3 R176x2", "DM:1 R2000x62", "C0:1 R8x1"}, Loc_Dev.Log)
     End Sub
@@ -251,7 +177,7 @@ Public Class DeviceTests
         ' The sender: a second EcoKeeper (simulation, auto online) in its own folder, sending to this one's UDP port.
         Dim sSender As String = Path.Combine(Loc_Dir, "sender")
         Directory.CreateDirectory(sSender)
-        For Each f In Directory.GetFiles(Loc_ExeDir).Where(Function(x) {"EcoKeeper.", "System.", "ITEM", "Logging"}.Any(Function(n) Path.GetFileName(x).StartsWith(n)))
+        For Each f In Directory.GetFiles(G_ExeDir).Where(Function(x) {"EcoKeeper.", "System.", "ITEM", "Logging"}.Any(Function(n) Path.GetFileName(x).StartsWith(n)))
             File.Copy(f, Path.Combine(sSender, Path.GetFileName(f)))
         Next
         DoWriteSettings(sSender, sSender, "[SIMULATION]" & vbLf & "SIMULATION=1" & vbLf & "[ONLINE]" & vbLf & "MODE=1" & vbLf & "[UDP]" & vbLf &
@@ -262,7 +188,7 @@ Public Class DeviceTests
                   Using p As Process = Process.Start(New ProcessStartInfo("mono", "EcoKeeper.exe") With {.WorkingDirectory = sSender, .UseShellExecute = False})
                       Try
                           WaitFor(Function() DoDayLine("00") <> "" AndAlso DoDayLine("01") <> "" AndAlso DoDayLine("02") <> "" AndAlso
-                                             UI(frm, Function() CStr(frm.DataGridView1.Rows(0).Cells(2).Value)) = "5.12")
+                                             UI(Function() CStr(frm.DataGridView1.Rows(0).Cells(2).Value)) = "5.12")
                       Finally
                           p.Kill()
                           p.WaitForExit()

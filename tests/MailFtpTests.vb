@@ -12,9 +12,8 @@ Public Class MailFtpTests
     Implements IDisposable
 
     Private ReadOnly Loc_Dir As String = Path.Combine(Path.GetTempPath(), "mailftptest_" & Guid.NewGuid().ToString("N"))
-    Private ReadOnly Loc_ExeDir As String = AppDomain.CurrentDomain.BaseDirectory    ' EcoKeeper.exe's folder
     Private ReadOnly Loc_MyPath As String = KSPMyAppDir()       ' G_MyPath of the program started here
-    Private ReadOnly Loc_RebootLog As String = Path.Combine(Loc_ExeDir, "ExitWindowsEx.log")
+    Private ReadOnly Loc_RebootLog As String = Path.Combine(G_ExeDir, "ExitWindowsEx.log")
     ' Module state the tests change, put back in Dispose.
     Private ReadOnly Loc_Fields() As FieldInfo = GetType(ModFTPUpload).GetFields().Concat(GetType(ModMailBaseInf).GetFields()).Concat(GetType(ModIF).GetFields()).Concat(
         {"G_MyPath", "G_SystemIniPath", "G_AutoEndHour", "G_AutoEndMinu", "G_AutoEndLastExeDate", "G_AutoRebootHour", "G_AutoRebootMinu", "G_AutoRebootLastExeDate"}.
@@ -26,9 +25,11 @@ Public Class MailFtpTests
 
     Public Sub New()
         Directory.CreateDirectory(Loc_Dir)
+        DoSaveIni()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        DoEnd()
         If Loc_Server IsNot Nothing Then Loc_Server.Kill() : Loc_Server.WaitForExit()
         For i As Integer = 0 To Loc_Fields.Length - 1
             Loc_Fields(i).SetValue(Nothing, Loc_Values(i))
@@ -49,24 +50,16 @@ Public Class MailFtpTests
         psi.UseShellExecute = False : psi.RedirectStandardError = True : psi.RedirectStandardOutput = True
         Loc_Server = Process.Start(psi)
         Loc_Server.BeginErrorReadLine() : Loc_Server.BeginOutputReadLine()
-        Assert.True(WaitFor(Function()
-                                Try
-                                    Using c As New TcpClient("127.0.0.1", Loc_Port)
-                                    End Using
-                                    Return True
-                                Catch ex As SocketException
-                                    Return False
-                                End Try
-                            End Function))
+        WaitFor(Function()
+                    Try
+                        Using c As New TcpClient("127.0.0.1", Loc_Port)
+                        End Using
+                        Return True
+                    Catch ex As SocketException
+                        Return False
+                    End Try
+                End Function)
     End Sub
-
-    Private Shared Function WaitFor(ByVal f As Func(Of Boolean)) As Boolean
-        Dim limit As Date = Now.AddSeconds(30)
-        While Not f() AndAlso Now < limit
-            Thread.Sleep(100)
-        End While
-        Return f()
-    End Function
 
     ' A time set to the present minute must still be it when the program checks it a few seconds on.
     Private Shared Function NowAwayFromMinuteEnd() As Date
@@ -78,28 +71,9 @@ Public Class MailFtpTests
         File.WriteAllLines(Path.Combine(Loc_MyPath, sName), sLines)
     End Sub
 
-    ' The program's own start (as in StartTests) on an STA thread; returns when FrmMain's timers run.
-    Private Shared Function StartProgram(ByRef t As Thread) As FrmMain
-        Dim app As New EcoKeeper.My.MyApplication()
-        t = New Thread(Sub() app.Run(New String() {}))
-        t.SetApartmentState(ApartmentState.STA)
-        t.Start()
-        Dim frm As FrmMain = Nothing
-        Assert.True(WaitFor(Function()
-                                frm = app.OpenForms.OfType(Of FrmMain)().FirstOrDefault(Function(f) f.Visible)
-                                Return frm IsNot Nothing AndAlso frm.IsHandleCreated AndAlso CBool(frm.Invoke(Function() frm.TimDispDayTime.Enabled))
-                            End Function))
-        Return frm
-    End Function
-
-    Private Shared Sub CloseProgram(ByVal frm As FrmMain, ByVal t As Thread)
-        If t.IsAlive Then frm.Invoke(Sub() frm.Close())
-        Assert.True(t.Join(30000))
-    End Sub
-
     ' TimDispDayTime checks the end / reboot times every 45th tick: its next tick is made the 45th.
-    Private Shared Sub CheckEndOrRebootOnNextTick(ByVal frm As FrmMain)
-        frm.Invoke(Sub() GetType(FrmMain).GetField("Loc_TimeOutCounter2", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(frm, 1))
+    Private Shared Sub CheckEndOrRebootOnNextTick()
+        UI(Sub() GetType(FrmMain).GetField("Loc_TimeOutCounter2", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(G_Main, 1))
     End Sub
 
     ' The data folder: a file at its top and a day file in a subfolder; the FTP server's root beside it.
@@ -146,7 +120,7 @@ Public Class MailFtpTests
         ' with the start of SendMail.exe and the arguments that DoSendMailProcedure makes.
         Dim sMail As String = Path.Combine(Loc_Dir, "mail.txt")
         StartServer("-c ""import smtpd,asyncore,sys;S=type('S',(smtpd.SMTPServer,),{{'process_message':lambda s,p,f,r,d,**k:(open(sys.argv[2],'ab').write(d),None)[1]}});S(('127.0.0.1',int(sys.argv[1])),None);asyncore.loop()"" {0} " & sMail)
-        File.Copy(Path.Combine(Loc_ExeDir, "SendMail.exe"), Path.Combine(Loc_Dir, "SendMail.exe"))
+        File.Copy(Path.Combine(G_ExeDir, "SendMail.exe"), Path.Combine(Loc_Dir, "SendMail.exe"))
         G_MyPath = Loc_Dir
         G_SendFrSMTP = "127.0.0.1:" & Loc_Port : G_SendFrSMTPPORT = 0
         G_FromUser = "user" : G_FromPassword = "pass" : G_FromMailAdr = "from@example.com"
@@ -190,24 +164,18 @@ Public Class MailFtpTests
     <Fact>
     Public Sub FtpDialogsTestRequestUploadsTheDataFolder()
         Dim sSrv As String = MakeDataAndFtpServer()
-        WriteMyPathIni("FTP.INI", "[FTP]", "LOCALFOLDER=" & Path.Combine(Loc_Dir, "data"), "WINSCPEXE=" & Path.Combine(Loc_ExeDir, "WinSCP.exe"))
-        Dim t As Thread = Nothing
-        Dim frm As FrmMain = StartProgram(t)
+        WriteMyPathIni("FTP.INI", "[FTP]", "LOCALFOLDER=" & Path.Combine(Loc_Dir, "data"), "WINSCPEXE=" & Path.Combine(G_ExeDir, "WinSCP.exe"))
+        DoStart(30)
         Try
             ' 基本設定 ▸ FTP基本設定 (licence BUNRUI1, which the trial has), then the dialog's test button.
-            frm.BeginInvoke(Sub() frm.FTP基本設定ToolStripMenuItem.PerformClick())
-            Dim dlg As FrmFTPSet = Nothing
-            Assert.True(WaitFor(Function()
-                                    dlg = CType(frm.Invoke(Function() System.Windows.Forms.Application.OpenForms.OfType(Of FrmFTPSet)().FirstOrDefault()), FrmFTPSet)
-                                    Return dlg IsNot Nothing AndAlso dlg.IsHandleCreated
-                                End Function))
-            dlg.Invoke(Sub()
-                           dlg.txtHostName.Text = "127.0.0.1:" & Loc_Port : dlg.txtUserID.Text = "user" : dlg.txtPassword.Text = "pass"
-                           dlg.btnTESTUpload.PerformClick()
-                       End Sub)
-            Assert.True(WaitFor(Function() Uploaded(sSrv)))
+            Dim dlg As FrmFTPSet = Open(Of FrmFTPSet)(AddressOf G_Main.FTP基本設定ToolStripMenuItem.PerformClick)
+            UI(Sub()
+                   dlg.txtHostName.Text = "127.0.0.1:" & Loc_Port : dlg.txtUserID.Text = "user" : dlg.txtPassword.Text = "pass"
+                   dlg.btnTESTUpload.PerformClick()
+               End Sub)
+            WaitFor(Function() Uploaded(sSrv))
         Finally
-            CloseProgram(frm, t)
+            DoQuit()
         End Try
     End Sub
 
@@ -216,14 +184,13 @@ Public Class MailFtpTests
         Dim sSrv As String = MakeDataAndFtpServer()
         Dim d As Date = NowAwayFromMinuteEnd()
         WriteMyPathIni("FTP.INI", "[FTP]", "HOSTNAME=127.0.0.1:" & Loc_Port, "USERID=user", "PASSWORD=pass",
-                    "LOCALFOLDER=" & Path.Combine(Loc_Dir, "data"), "WINSCPEXE=" & Path.Combine(Loc_ExeDir, "WinSCP.exe"),
+                    "LOCALFOLDER=" & Path.Combine(Loc_Dir, "data"), "WINSCPEXE=" & Path.Combine(G_ExeDir, "WinSCP.exe"),
                     "AUTOWITHTIME=1", "AUTOHOUR=" & d.Hour, "AUTOMINUTE=" & d.Minute)
-        Dim t As Thread = Nothing
-        Dim frm As FrmMain = StartProgram(t)
+        DoStart(30)
         Try
-            Assert.True(WaitFor(Function() Uploaded(sSrv)))
+            WaitFor(Function() Uploaded(sSrv))
         Finally
-            CloseProgram(frm, t)
+            DoQuit()
         End Try
         Assert.Contains("AUTODONEDATE=" & d.ToString("yyyyMMdd"), File.ReadAllText(Path.Combine(Loc_MyPath, "FTP.INI")))
     End Sub
@@ -232,10 +199,9 @@ Public Class MailFtpTests
     Public Sub AutoEndClosesTheProgramAtItsTime()
         Dim d As Date = NowAwayFromMinuteEnd()
         WriteMyPathIni("ENDREBOOT.ini", "[AUTOEND&REBOOT]", "AUTOENDHOUR=" & d.Hour, "AUTOENDMINU=" & d.Minute)
-        Dim t As Thread = Nothing
-        Dim frm As FrmMain = StartProgram(t)
-        CheckEndOrRebootOnNextTick(frm)
-        Assert.True(t.Join(10000))
+        DoStart(30)
+        CheckEndOrRebootOnNextTick()
+        Assert.True(G_Thread.Join(10000))
         Assert.Contains("AUTOENDEXECDATE=" & d.ToString("yyyyMMdd"), File.ReadAllText(Path.Combine(Loc_MyPath, "ENDREBOOT.ini")))
     End Sub
 
@@ -243,13 +209,12 @@ Public Class MailFtpTests
     Public Sub AutoRebootReachesTheExitWindowsExStandIn()
         Dim d As Date = NowAwayFromMinuteEnd()
         WriteMyPathIni("ENDREBOOT.ini", "[AUTOEND&REBOOT]", "AUTOREBOOTHOUR=" & d.Hour, "AUTOREBOOTMINU=" & d.Minute)
-        Dim t As Thread = Nothing
-        Dim frm As FrmMain = StartProgram(t)
+        DoStart(30)
         Try
-            CheckEndOrRebootOnNextTick(frm)
-            Assert.True(WaitFor(Function() File.Exists(Loc_RebootLog)))
+            CheckEndOrRebootOnNextTick()
+            WaitFor(Function() File.Exists(Loc_RebootLog))
         Finally
-            CloseProgram(frm, t)
+            DoQuit()
         End Try
         Assert.Contains(" uFlags=6 ", File.ReadAllText(Loc_RebootLog))     ' EWX_FORCE Or EWX_REBOOT
     End Sub

@@ -1,5 +1,4 @@
 Imports System.Reflection
-Imports System.Threading
 Imports System.Windows.Forms
 Imports EcoKeeper
 
@@ -11,45 +10,22 @@ Imports EcoKeeper
 Public Class SettingsJobTests
     Implements IDisposable
 
-    Private ReadOnly Loc_Dir As String = Path.GetDirectoryName(GetType(FrmMain).Assembly.Location)
-    Private ReadOnly Loc_Ini As New Dictionary(Of String, Byte())
     Private ReadOnly Loc_Root As String = G_RootDir
-    Private Loc_Thread As Thread
-    Private Loc_Main As FrmMain
 
     Public Sub New()
-        For Each f In IniFiles()
-            Loc_Ini(f) = File.ReadAllBytes(f)
-        Next
+        DoSaveIni()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Try
-            ' Ends the program, closing first what a failed test left open (innermost first).
-            If Loc_Thread IsNot Nothing AndAlso Loc_Thread.IsAlive Then
-                Quit(Sub()
-                         For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso x IsNot Loc_Main).Reverse().ToList()
-                             f.Close()
-                         Next
-                         Loc_Main.終了ToolStripMenuItem.PerformClick()
-                     End Sub)
-            End If
+            DoEnd()
         Finally
-            For Each f In IniFiles()
-                If Not Loc_Ini.ContainsKey(f) Then File.Delete(f)
-            Next
-            For Each kv In Loc_Ini
-                File.WriteAllBytes(kv.Key, kv.Value)
-            Next
             G_Language = 0 : G_DebugLog1 = 0 : G_DebugLog2 = 0 : G_RootDir = Loc_Root
         End Try
     End Sub
 
-    Private Function IniFiles() As IEnumerable(Of String)
-        Return Directory.GetFiles(Loc_Dir).Where(Function(f) f.EndsWith(".ini", StringComparison.OrdinalIgnoreCase)).ToList()
-    End Function
     Private Function IniPath(sFile As String) As String
-        Return Path.Combine(Loc_Dir, sFile)
+        Return Path.Combine(G_ExeDir, sFile)
     End Function
     Private Function Ini(sFile As String, sSec As String, sKey As String) As String
         Return KSPBAS1.KSPDoGetIniString2(sSec, sKey, "", IniPath(sFile))
@@ -58,74 +34,18 @@ Public Class SettingsJobTests
         KSPBAS1.KSPDoSetIniString(sSec, sKey, sVal, IniPath(sFile))
     End Sub
 
-    ' As StartTests: the main window once the splash is gone and the trend graph is up.
-    Private Sub StartProgram()
-        Dim app As New EcoKeeper.My.MyApplication()
-        G_DispGraphName = ""
-        Loc_Thread = New Thread(Sub() app.Run(New String() {}))
-        Loc_Thread.SetApartmentState(ApartmentState.STA)
-        Loc_Thread.Start()
-        Dim limit As Date = Now.AddSeconds(60)
-        While (G_DispGraphName <> G_MSG_GRAPHTTL01 OrElse (app.SplashScreen IsNot Nothing AndAlso Not app.SplashScreen.IsDisposed)) AndAlso Now < limit
-            Thread.Sleep(100)
-        End While
-        Loc_Main = app.OpenForms.OfType(Of FrmMain)().First(Function(f) f.Visible)
-    End Sub
-
-    ''' <summary>Ends the program through the click and waits for its thread to end.</summary>
-    Private Sub Quit(click As Action)
-        Loc_Main.BeginInvoke(click)
-        Assert.True(Loc_Thread.Join(30000))
-    End Sub
-
-    ''' <summary>Runs f on the program's thread (under Mono, Invoke on this window runs on the caller's).</summary>
-    Private Function OnUi(f As [Delegate]) As Object
-        Return Loc_Main.EndInvoke(Loc_Main.BeginInvoke(f))
-    End Function
-
-    ''' <summary>Runs f on the program's thread until it gives something other than Nothing / False.</summary>
-    Private Function WaitFor(f As Func(Of Object)) As Object
-        Dim limit As Date = Now.AddSeconds(20)
-        Do
-            Dim v As Object = OnUi(f)
-            If v IsNot Nothing AndAlso Not v.Equals(False) Then Return v
-            Assert.True(Now < limit, "timed out")
-            Thread.Sleep(50)
-        Loop
-    End Function
-
-    ''' <summary>Posts a click (dialogs and message boxes are modal) and returns the new form it opens.</summary>
-    Private Function Opened(click As Action, isIt As Func(Of Form, Boolean)) As Form
-        Dim before = DirectCast(OnUi(Function() Application.OpenForms.Cast(Of Form)().ToList()), List(Of Form))
-        Loc_Main.BeginInvoke(click)
-        Return DirectCast(WaitFor(Function() Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.Visible AndAlso isIt(x) AndAlso Not before.Contains(x))), Form)
-    End Function
-    Private Function Open(Of T As Form)(click As Action) As T
-        Return DirectCast(Opened(click, Function(x) TypeOf x Is T), T)
-    End Function
-
     ''' <summary>Clicks what closes the dialog and waits until it is gone.</summary>
     Private Sub Submit(dlg As Form, click As Action)
-        OnUi(click)
-        WaitFor(Function() Not dlg.Visible)
+        UI(click)
+        WaitUI(Function() Not dlg.Visible)
     End Sub
-
-    ''' <summary>Posts a click, answers the message box it shows (Mono's MessageBoxForm) with OK and gives its text.</summary>
-    Private Function MsgText(click As Action) As String
-        Dim box As Form = Opened(click, Function(x) x.GetType().Name = "MessageBoxForm")
-        WaitFor(Function()
-                    If box.Visible Then box.Controls.OfType(Of Button)().First().PerformClick()
-                    Return Not box.Visible
-                End Function)
-        Return CStr(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box))
-    End Function
 
     <Fact>
     Public Sub LicenceRegistrationRefusesAShortTextAndStoresAnImportedOneWithoutGrantingALicence()
         SetIni("LIC.INI", "SYSTEM", "LIC", "")
-        StartProgram()
-        Dim frm = Open(Of FrmLicense)(AddressOf Loc_Main.ライセンス情報ToolStripMenuItem.PerformClick)
-        OnUi(Sub() frm.txtLICENSE.Text = "0123456789")
+        DoStart()
+        Dim frm = Open(Of FrmLicense)(AddressOf G_Main.ライセンス情報ToolStripMenuItem.PerformClick)
+        UI(Sub() frm.txtLICENSE.Text = "0123456789")
         Assert.Equal("ライセンス情報が間違っています。", MsgText(AddressOf frm.btnOK.PerformClick))
         Assert.Equal("", Ini("LIC.INI", "SYSTEM", "LIC"))
 
@@ -136,10 +56,10 @@ Public Class SettingsJobTests
         KSPBAS1.KSPDoSetIniString("SYSTEM", "KEY", Ini("LIC.INI", "SYSTEM", "KEY"), sFile)
         KSPBAS1.KSPDoSetIniString("SYSTEM", "LIC", sLic, sFile)
         Dim frm2 = Open(Of FrmLicense2)(AddressOf frm.btnREF.PerformClick)
-        OnUi(Sub() frm2.txtLICFILE.Text = sFile)
+        UI(Sub() frm2.txtLICFILE.Text = sFile)
         Submit(frm2, AddressOf frm2.btnOK.PerformClick)
         File.Delete(sFile)
-        WaitFor(Function() frm.txtLICENSE.Text = sLic)
+        WaitUI(Function() frm.txtLICENSE.Text = sLic)
         Assert.Equal("更新情報を保存しました。", MsgText(AddressOf frm.btnOK.PerformClick))
         Assert.Equal(sLic, Ini("LIC.INI", "SYSTEM", "LIC"))
         ' Stored is not licensed: the check stays in force.
@@ -150,12 +70,12 @@ Public Class SettingsJobTests
     <Fact>
     Public Sub MaintenanceSavesToSystemIniOnlyWithTheMaintenanceWord()
         SetIni("System.ini", "DEBUG", "DEBUGLOG2", "0")
-        StartProgram()
-        Dim frm = Open(Of FrmMaintenanceSet)(AddressOf Loc_Main.メンテナンス設定ToolStripMenuItem.PerformClick)
-        OnUi(Sub() frm.cmb05.SelectedIndex = 1)
+        DoStart()
+        Dim frm = Open(Of FrmMaintenanceSet)(AddressOf G_Main.メンテナンス設定ToolStripMenuItem.PerformClick)
+        UI(Sub() frm.cmb05.SelectedIndex = 1)
         Assert.Equal("正しい認証ワードを入れてください。", MsgText(AddressOf frm.btnOK.PerformClick))
         Assert.Equal("0", Ini("System.ini", "DEBUG", "DEBUGLOG2"))
-        OnUi(Sub() frm.txtNINSHOU.Text = "YOUR_MAINTENANCE_PASSWORD")
+        UI(Sub() frm.txtNINSHOU.Text = "YOUR_MAINTENANCE_PASSWORD")
         Submit(frm, AddressOf frm.btnOK.PerformClick)
         Assert.Equal("1", Ini("System.ini", "DEBUG", "DEBUGLOG2"))
         Assert.Equal(1, G_IF_SUBFORMRESULT)
@@ -163,27 +83,27 @@ Public Class SettingsJobTests
 
     <Fact>
     Public Sub Maintenance2SavesEndTimesAndRegistersAndDeletesTheLauncherAutorun()
-        StartProgram()
+        DoStart()
         Dim sRun As String = G_MyPath & "\EcoKeeperLauncher.exe"
         Try
-            Dim frm = Open(Of FrmMaintenanceSet2)(AddressOf Loc_Main.メンテナンス2設定ToolStripMenuItem.PerformClick)
-            OnUi(Sub() frm.txtNINSHOU.Text = "MAINTENANCE_PASSWORD")
+            Dim frm = Open(Of FrmMaintenanceSet2)(AddressOf G_Main.メンテナンス2設定ToolStripMenuItem.PerformClick)
+            UI(Sub() frm.txtNINSHOU.Text = "MAINTENANCE_PASSWORD")
             Submit(frm, AddressOf frm.btnRegAutoStart.PerformClick)
             Assert.Equal(sRun, ModAutoRun.DoGetCurrentVersionRun())
 
-            frm = Open(Of FrmMaintenanceSet2)(AddressOf Loc_Main.メンテナンス2設定ToolStripMenuItem.PerformClick)
-            Assert.Equal(sRun, CStr(OnUi(Function() frm.txtAutoRun.Text)))
-            OnUi(Sub()
-                            frm.txtENDHOUR.Text = "23" : frm.txtENDMINU.Text = "5a"
-                            frm.txtNINSHOU.Text = "MAINTENANCE_PASSWORD"
-                        End Sub)
+            frm = Open(Of FrmMaintenanceSet2)(AddressOf G_Main.メンテナンス2設定ToolStripMenuItem.PerformClick)
+            Assert.Equal(sRun, CStr(UI(Function() frm.txtAutoRun.Text)))
+            UI(Sub()
+                   frm.txtENDHOUR.Text = "23" : frm.txtENDMINU.Text = "5a"
+                   frm.txtNINSHOU.Text = "MAINTENANCE_PASSWORD"
+               End Sub)
             Assert.Equal("入力データが間違っています。", MsgText(AddressOf frm.btnOK.PerformClick))
-            OnUi(Sub() frm.txtENDMINU.Text = "59")
+            UI(Sub() frm.txtENDMINU.Text = "59")
             Submit(frm, AddressOf frm.btnOK.PerformClick)
             Assert.Equal({"23", "59"}, {Ini(GC_EndAndRebootINI, "AUTOEND&REBOOT", "AUTOENDHOUR"), Ini(GC_EndAndRebootINI, "AUTOEND&REBOOT", "AUTOENDMINU")})
 
-            frm = Open(Of FrmMaintenanceSet2)(AddressOf Loc_Main.メンテナンス2設定ToolStripMenuItem.PerformClick)
-            OnUi(Sub() frm.txtNINSHOU.Text = "MAINTENANCE_PASSWORD")
+            frm = Open(Of FrmMaintenanceSet2)(AddressOf G_Main.メンテナンス2設定ToolStripMenuItem.PerformClick)
+            UI(Sub() frm.txtNINSHOU.Text = "MAINTENANCE_PASSWORD")
             Submit(frm, AddressOf frm.btnDeleteAutoRun.PerformClick)
             Assert.Null(ModAutoRun.DoGetCurrentVersionRun())
         Finally
@@ -195,15 +115,15 @@ Public Class SettingsJobTests
     Public Sub BaseSettingsRefuseAnOutOfRangeVoltageThenSaveTheThreeFiles()
         SetIni("System.ini", "ONLINE", "MODE", "0")
         SetIni("System.ini", "DEBUG", "DEBUGLOG2", "0")
-        StartProgram()
-        Dim frm = Open(Of FrmBaseParameterSet)(AddressOf Loc_Main.子機数設定ToolStripMenuItem.PerformClick)
-        OnUi(Sub()
-                        frm.txtBaseItem01.Text = "東京工場" : frm.txtItem01.Text = "1000"
-                        frm.cmbOnlineMode.SelectedIndex = 1 : frm.cmbLogCSVOUT.SelectedIndex = 1
-                    End Sub)
+        DoStart()
+        Dim frm = Open(Of FrmBaseParameterSet)(AddressOf G_Main.子機数設定ToolStripMenuItem.PerformClick)
+        UI(Sub()
+               frm.txtBaseItem01.Text = "東京工場" : frm.txtItem01.Text = "1000"
+               frm.cmbOnlineMode.SelectedIndex = 1 : frm.cmbLogCSVOUT.SelectedIndex = 1
+           End Sub)
         Assert.Equal("入力データが間違っています", MsgText(AddressOf frm.CmdSubmit.PerformClick))
         Assert.Equal("0", Ini("System.ini", "ONLINE", "MODE"))
-        OnUi(Sub() frm.txtItem01.Text = "200")
+        UI(Sub() frm.txtItem01.Text = "200")
         Submit(frm, AddressOf frm.CmdSubmit.PerformClick)
         Assert.Equal({"1", "1"}, {Ini("System.ini", "ONLINE", "MODE"), Ini("System.ini", "DEBUG", "DEBUGLOG2")})
         Assert.Equal("東京工場", Ini("Customer.ini", "BASEINF", "Customer"))
@@ -212,27 +132,27 @@ Public Class SettingsJobTests
 
     <Fact>
     Public Sub LocationNameIsSavedAndHeadsTheTree()
-        StartProgram()
-        Dim frm = Open(Of FrmMasClient)(AddressOf Loc_Main.ロケーション登録ToolStripMenuItem.PerformClick)
-        OnUi(Sub()
-                        frm.txtClientName.Text = " 第2工場 "
-                        frm.CmdSubmit.PerformClick()
-                    End Sub)
+        DoStart()
+        Dim frm = Open(Of FrmMasClient)(AddressOf G_Main.ロケーション登録ToolStripMenuItem.PerformClick)
+        UI(Sub()
+               frm.txtClientName.Text = " 第2工場 "
+               frm.CmdSubmit.PerformClick()
+           End Sub)
         Submit(frm, AddressOf frm.CmdExit.PerformClick)
         Assert.Equal("第2工場", Ini(GC_MyIniName, "Client", "LOCATIONNAME"))
-        WaitFor(Function() Loc_Main.TreeView1.Nodes(0).Text = "第2工場")
+        WaitUI(Function() G_Main.TreeView1.Nodes(0).Text = "第2工場")
     End Sub
 
     <Fact>
     Public Sub AttachmentSettingsSaveBothListsToGraphAction()
         SetIni("System.ini", "GRAPHACTION", "ATTACHMENTTEMP", "1,1,1,1,1,1,1,1")
         SetIni("System.ini", "GRAPHACTION", "ATTACHMENTMOJI", "1,1,1,1,1,1,1,1")
-        StartProgram()
-        Dim frm = Open(Of FrmAttachment)(AddressOf Loc_Main.アタッチメント設定ToolStripMenuItem.PerformClick)
-        OnUi(Sub() frm.cmb01.SelectedIndex = 0)
+        DoStart()
+        Dim frm = Open(Of FrmAttachment)(AddressOf G_Main.アタッチメント設定ToolStripMenuItem.PerformClick)
+        UI(Sub() frm.cmb01.SelectedIndex = 0)
         Submit(frm, AddressOf frm.btnOK.PerformClick)
-        Dim frm2 = Open(Of FrmAttachmentMOJI)(AddressOf Loc_Main.アタッチメント設定グラフ値ToolStripMenuItem.PerformClick)
-        OnUi(Sub() frm2.cmb08.SelectedIndex = 0)
+        Dim frm2 = Open(Of FrmAttachmentMOJI)(AddressOf G_Main.アタッチメント設定グラフ値ToolStripMenuItem.PerformClick)
+        UI(Sub() frm2.cmb08.SelectedIndex = 0)
         Submit(frm2, AddressOf frm2.btnOK.PerformClick)
         Assert.Equal("0,1,1,1,1,1,1,1", Ini("System.ini", "GRAPHACTION", "ATTACHMENTTEMP"))
         Assert.Equal("1,1,1,1,1,1,1,0", Ini("System.ini", "GRAPHACTION", "ATTACHMENTMOJI"))
@@ -240,36 +160,36 @@ Public Class SettingsJobTests
 
     <Fact>
     Public Sub LinkSettingsSaveSerialLanAndUdpAndTheTrialRefusesTheUdpMenu()
-        StartProgram()
-        Dim frm = Open(Of FrmComSetting)(AddressOf Loc_Main.通信基本設定ToolStripMenuItem.PerformClick)
-        OnUi(Sub()
-                        frm.txtEcoKeeperName.Text = "EK-A" : frm.ListBox2.SelectedIndex = 1
-                    End Sub)
+        DoStart()
+        Dim frm = Open(Of FrmComSetting)(AddressOf G_Main.通信基本設定ToolStripMenuItem.PerformClick)
+        UI(Sub()
+               frm.txtEcoKeeperName.Text = "EK-A" : frm.ListBox2.SelectedIndex = 1
+           End Sub)
         Submit(frm, AddressOf frm.CmdSubmit.PerformClick)
         Assert.Equal("9600", Ini("System.ini", "RS232C", "ComDisc"))
         Assert.Equal("EK-A", Ini(GC_MyIniName, "Ch", "Name01"))
-        WaitFor(Function() Loc_Main.Text.Contains(",9600,"))
+        WaitUI(Function() G_Main.Text.Contains(",9600,"))
 
-        Dim frm2 = Open(Of FrmLANSet)(AddressOf Loc_Main.LAN設定ToolStripMenuItem.PerformClick)
-        OnUi(Sub() frm2.txtIPADR.Text = " ")
+        Dim frm2 = Open(Of FrmLANSet)(AddressOf G_Main.LAN設定ToolStripMenuItem.PerformClick)
+        UI(Sub() frm2.txtIPADR.Text = " ")
         Assert.Equal(ModMessageMsg.Msg_E_003, MsgText(AddressOf frm2.btnOK.PerformClick))
-        OnUi(Sub()
-                        frm2.txtIPADR.Text = "127.0.0.1" : frm2.txtPortNo.Text = "50100"
-                    End Sub)
+        UI(Sub()
+               frm2.txtIPADR.Text = "127.0.0.1" : frm2.txtPortNo.Text = "50100"
+           End Sub)
         Submit(frm2, AddressOf frm2.btnOK.PerformClick)
         Assert.Equal({"127.0.0.1", "50100"}, {Ini(GC_PROTOCOL_INIFILE, "TCPIP", "IPADR"), Ini(GC_PROTOCOL_INIFILE, "TCPIP", "PORTNO")})
 
         ' UDP is an option: the trial refuses the menu; the dialog behind the check saves [UDP].
-        Assert.Equal(GC_NOLICENSE_MSG, MsgText(AddressOf Loc_Main.UDP基本設定ToolStripMenuItem.PerformClick))
+        Assert.Equal(GC_NOLICENSE_MSG, MsgText(AddressOf G_Main.UDP基本設定ToolStripMenuItem.PerformClick))
         Assert.Empty(Application.OpenForms.OfType(Of FrmUDPSET)())
         Dim frm3 = Open(Of FrmUDPSET)(Sub()
                                           Using f As New FrmUDPSET
                                               f.ShowDialog()
                                           End Using
                                       End Sub)
-        OnUi(Sub()
-                        frm3.cmbSENDUDPFLAG.SelectedIndex = 1 : frm3.txtADDAdress.Text = "127.0.0.1"
-                    End Sub)
+        UI(Sub()
+               frm3.cmbSENDUDPFLAG.SelectedIndex = 1 : frm3.txtADDAdress.Text = "127.0.0.1"
+           End Sub)
         Submit(frm3, AddressOf frm3.btnOK.PerformClick)
         Assert.Equal({"1", "127.0.0.1"}, {Ini("System.ini", "UDP", "SENDUSE"), Ini("System.ini", "UDP", "SENDIP1")})
     End Sub
@@ -277,15 +197,15 @@ Public Class SettingsJobTests
     <Fact>
     Public Sub LanguageSwitchShowsItem02CaptionsAndIsSavedOnMenuExit()
         SetIni("System.ini", "LANGUAGE", "SELECT", "0")
-        StartProgram()
-        OnUi(Sub()
-                        Loc_Main.ToolStripComboBox1.SelectedIndex = 1
-                        GetType(ToolStripComboBox).GetMethod("OnDropDownClosed", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Loc_Main.ToolStripComboBox1, {EventArgs.Empty})
-                    End Sub)
-        Assert.Equal(Ini("ITEM02.INI", "MAINMENU", "ITEM12"), CStr(OnUi(Function() Loc_Main.ToolStripSplitButton1.Text)))
-        Assert.Equal(Ini("ITEM02.INI", "MESSAGE", "GRAPHTTL01"), CStr(OnUi(Function() Loc_Main.BtnMode02.Text)))
+        DoStart()
+        UI(Sub()
+               G_Main.ToolStripComboBox1.SelectedIndex = 1
+               GetType(ToolStripComboBox).GetMethod("OnDropDownClosed", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(G_Main.ToolStripComboBox1, {EventArgs.Empty})
+           End Sub)
+        Assert.Equal(Ini("ITEM02.INI", "MAINMENU", "ITEM12"), CStr(UI(Function() G_Main.ToolStripSplitButton1.Text)))
+        Assert.Equal(Ini("ITEM02.INI", "MESSAGE", "GRAPHTTL01"), CStr(UI(Function() G_Main.BtnMode02.Text)))
         Assert.Equal("0", Ini("System.ini", "LANGUAGE", "SELECT"))
-        Quit(AddressOf Loc_Main.終了ToolStripMenuItem.PerformClick)
+        DoQuit(AddressOf G_Main.終了ToolStripMenuItem.PerformClick)
         Assert.Equal("1", Ini("System.ini", "LANGUAGE", "SELECT"))
     End Sub
 
@@ -296,18 +216,18 @@ Public Class SettingsJobTests
         SetIni("System.ini", "SYSTEM", "ROOTDIR", sRoot)
         SetIni(GC_MyIniName, "Ch", "BRPM101", "02")
         Try
-            StartProgram()
+            DoStart()
             ' Two meter-1 readings as the link queues them, in two minutes: the first minute's row is written.
-            OnUi(Sub()
-                            ModQueueDATA.DoSetQueueDATA("#ECOPWMETER#20240205,101500,02,12.5,100")
-                            ModQueueDATA.DoSetQueueDATA("#ECOPWMETER#20240205,101600,02,13.5,110")
-                        End Sub)
+            UI(Sub()
+                   ModQueueDATA.DoSetQueueDATA("#ECOPWMETER#20240205,101500,02,12.5,100")
+                   ModQueueDATA.DoSetQueueDATA("#ECOPWMETER#20240205,101600,02,13.5,110")
+               End Sub)
             Dim sCsv As String = ModTRENDDATACSV.DoMakeTRENDDATAFileFullPath()
-            WaitFor(Function() File.Exists(sCsv))
+            WaitUI(Function() File.Exists(sCsv))
             Dim lines = File.ReadAllLines(sCsv, System.Text.Encoding.GetEncoding(932))
             Assert.Equal({G_MSG_CSVTRENDDATA_TITLE, "2024/02/05,10:15,12.5,100" & New String(","c, 20)}, lines)
         Finally
-            If Loc_Thread.IsAlive Then Quit(AddressOf Loc_Main.Close)
+            If G_Thread.IsAlive Then DoQuit(AddressOf G_Main.Close)
             ModTRENDDATACSV.DoDBG_TRENDDATA_Init()
             If Directory.Exists(sRoot) Then Directory.Delete(sRoot, True)
         End Try
@@ -317,13 +237,13 @@ Public Class SettingsJobTests
     Public Sub ToolbarExitSavesTheLanguageAndTheDebugCounters()
         SetIni("System.ini", "DEBUG", "DEBUGLOG", "1")
         SetIni("System.ini", "LANGUAGE", "SELECT", "0")
-        StartProgram()
+        DoStart()
         SetIni("System.ini", "LANGUAGE", "SELECT", "9")
         Dim dStart As Date = Now.AddSeconds(-1)
-        Quit(AddressOf Loc_Main.ToolStripButton1.PerformClick)
+        DoQuit(AddressOf G_Main.ToolStripButton1.PerformClick)
         Assert.Equal("0", Ini("System.ini", "LANGUAGE", "SELECT"))
         For Each sName In {"MULTIPURPOSE.TXT", "DBGSNDSEQCNT.TXT"}
-            Dim f As String = Directory.GetFiles(Loc_Dir, "*" & sName).Single(Function(x) File.GetLastWriteTime(x) >= dStart)
+            Dim f As String = Directory.GetFiles(G_ExeDir, "*" & sName).Single(Function(x) File.GetLastWriteTime(x) >= dStart)
             File.Delete(f)
         Next
     End Sub
