@@ -252,7 +252,7 @@ Public Class frmMain
             Try
 
                 'LAUNCH実行
-                G_pROC(Idx) = Process.Start(G_LaunchJob(Idx))
+                G_pROC(Idx) = Process.Start(System.IO.Path.GetFullPath(G_LaunchJob(Idx)))
                 Call DoDisp1("LAUNCH[" + G_LaunchJob(Idx) + "]")
 
             Catch ex As Exception
