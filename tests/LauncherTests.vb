@@ -25,4 +25,19 @@ Public Class LauncherTests
         Assert.Equal("/bin/a.exe", EcoKeeperLauncher.ModLaunch.G_LaunchJob(1))
         Assert.Equal("/bin/b.exe", EcoKeeperLauncher.ModLaunch.G_LaunchJob(2))
     End Sub
+
+    <Fact>
+    Public Sub AJobThatFailsToStartLeavesTheJobsAfterItStartedOnEachPass()
+        File.WriteAllLines(IniFile, {"[LAUNCH]", "JOB01=nosuch.exe", "JOB02=/bin/true"})
+        EcoKeeperLauncher.ModLaunch.DoReadLaunchJobInf()
+        Using frm As New EcoKeeperLauncher.frmMain()
+            For i = 1 To 2
+                Dim before = EcoKeeperLauncher.ModLaunch.G_pROC(2)
+                If before IsNot Nothing Then before.WaitForExit()
+                frm.txtEventSystem.Text = "##EVENT##"       ' a pass, as the timer queues it
+                Assert.NotSame(before, EcoKeeperLauncher.ModLaunch.G_pROC(2))
+                Assert.NotNull(EcoKeeperLauncher.ModLaunch.G_pROC(2))
+            Next
+        End Using
+    End Sub
 End Class

@@ -1,4 +1,4 @@
-Imports EcoKeeperLauncher.KSPBAS1
+﻿Imports EcoKeeperLauncher.KSPBAS1
 Imports EcoKeeperLauncher.ModLaunch
 Imports EcoKeeperLauncher.ModMain
 
@@ -263,10 +263,10 @@ Public Class frmMain
 
                 Call Logging.KSPWrite_Logging(Logging.G_MyLOGLevelNow, 2, sMsg)
 
-                ' The failed slot is emptied so later passes and shutdown skip it.
+                ' The failed slot is emptied so later passes and shutdown skip it; the count stays, as
+                ' the slots keep their numbers.
                 G_LaunchJob(Idx) = ""
                 G_pROC(Idx) = Nothing
-                G_LaunchJobCnt = G_LaunchJobCnt - 1
 
             End Try
 
