@@ -144,18 +144,23 @@ Public Class SettingsJobTests
     End Sub
 
     <Fact>
-    Public Sub AttachmentSettingsSaveBothListsToGraphAction()
-        SetIni("System.ini", "GRAPHACTION", "ATTACHMENTTEMP", "1,1,1,1,1,1,1,1")
-        SetIni("System.ini", "GRAPHACTION", "ATTACHMENTMOJI", "1,1,1,1,1,1,1,1")
+    Public Sub AttachmentSettingsBringBackTheDefaultsAndSaveBothListsToGraphAction()
+        SetIni("System.ini", "GRAPHACTION", "ATTACHMENTTEMP", "1,0,1,1,0,1,0,1")
+        SetIni("System.ini", "GRAPHACTION", "ATTACHMENTMOJI", "1,0,1,1,0,1,0,1")
         DoStart()
         Dim frm = Open(Of FrmAttachment)(AddressOf G_Main.アタッチメント設定ToolStripMenuItem.PerformClick)
-        UI(Sub() frm.cmb01.SelectedIndex = 0)
+        UI(Sub()
+               frm.btnDefault.PerformClick() : frm.cmb01.SelectedIndex = 0
+           End Sub)
         Submit(frm, AddressOf frm.btnOK.PerformClick)
         Dim frm2 = Open(Of FrmAttachmentMOJI)(AddressOf G_Main.アタッチメント設定グラフ値ToolStripMenuItem.PerformClick)
-        UI(Sub() frm2.cmb08.SelectedIndex = 0)
+        UI(Sub()
+               frm2.btnDefault.PerformClick() : frm2.cmb08.SelectedIndex = 0
+           End Sub)
         Submit(frm2, AddressOf frm2.btnOK.PerformClick)
         Assert.Equal("0,1,1,1,1,1,1,1", Ini("System.ini", "GRAPHACTION", "ATTACHMENTTEMP"))
         Assert.Equal("1,1,1,1,1,1,1,0", Ini("System.ini", "GRAPHACTION", "ATTACHMENTMOJI"))
+        Assert.Equal({0, 1, 1}, {G_TemperatureAttachment(0), G_TemperatureAttachment(1), G_TemperatureAttachMOJI(1)})
     End Sub
 
     <Fact>

@@ -96,9 +96,9 @@ Public Class FrmAttachment
 
     '■標準設定ボタン
     Private Sub btnDefault_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDefault.Click
-        Call DoSetAttathmentInfToDEFAULT_BASE()     '■標準値設定
-        ' DoDispScreen reads only Loc_TemperatureAttachment, and nothing normalizes here, so
-        ' values outside 0 or 1 will not fit the combos.
+        ' The defaults go to the screen's copy only; the globals change on 登録.
+        Array.Copy(G_TemperatureAttachmentDEFAULT, Loc_TemperatureAttachment, C_ATTACHCNT)    '■標準値設定
+        DoNormalizeLocalVal()                       '■ローカル変数の正規化
         DoDispScreen()                              '■画面反映
     End Sub
 

@@ -88,7 +88,8 @@ Public Class FrmAttachmentMOJI
 
     Private Sub btnDefault_Click(sender As Object, e As EventArgs) Handles btnDefault.Click
 
-        DoSetAttathmentInfToDEFAULT_MOJI()
+        Array.Copy(G_TemperatureAttachMOJIDEFAULT, Loc_TemperatureAttachmentMOJI, C_ATTACHMOJICNT)
+        DoNormalizeLocalVal()
         DoDispScreen()
 
     End Sub
