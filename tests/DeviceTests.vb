@@ -131,24 +131,29 @@ Public Class DeviceTests
     End Sub
 
     <Fact>
-    Public Sub ParameterAndValueSetReachTheDeviceMemory()
+    Public Sub ParameterAndValueSetReachTheDeviceMemoryAndTheParametersShowAsTyped()
         DoSettings()
         DoRun(Sub(frm)
                   Dim para As FrmEcoKeeperParameter = Open(Of FrmEcoKeeperParameter)(AddressOf frm.TCPIP設定ToolStripMenuItem.PerformClick)
                   UI(Sub()
-                         para.txtItem01.Text = "35.5" : para.txtItem02.Text = "55"
+                         para.txtItem01.Text = "35.5" : para.txtItem02.Text = "55" : para.txtItem04.Text = "58.2"
                      End Sub)
                   MsgText(AddressOf para.CmdSubmit.PerformClick, DialogResult.Yes)
+                  WaitFor(Function() Loc_Dev.Log.Contains("DM:1 W860x16"))
+                  ' Reopened, the dialog shows the saved limits as typed, and 登録 finds no change.
+                  para = Open(Of FrmEcoKeeperParameter)(AddressOf frm.TCPIP設定ToolStripMenuItem.PerformClick)
+                  Assert.Equal({"35.5", "55.0", "0.0", "58.2"}, UI(Function() {para.txtItem01.Text, para.txtItem02.Text, para.txtItem03.Text, para.txtItem04.Text}))
+                  Assert.StartsWith("パラメータの変更はありません。", MsgText(AddressOf para.CmdSubmit.PerformClick, DialogResult.Yes))
                   Dim ope As FrmEcoPowerMeterOpe = Open(Of FrmEcoPowerMeterOpe)(AddressOf frm.EcoPowerMeter値セットToolStripMenuItem2.PerformClick)
                   UI(Sub()
                          ope.txtPMMsNo.Text = "2" : ope.txtDataRegister.Text = "123456"     ' preset D100: energy, 2 words
                      End Sub)
                   MsgText(AddressOf ope.btnStartWrite.PerformClick, DialogResult.Yes, DialogResult.OK)
-                  WaitFor(Function() Loc_Dev.Log.Contains("DM:1 W860x16") AndAlso Loc_Dev.Log.Contains("D:2 W100x2"))
+                  WaitFor(Function() Loc_Dev.Log.Where(Function(l) l = "DM:1 W860x16").Count() = 2 AndAlso Loc_Dev.Log.Contains("D:2 W100x2"))
               End Sub)
         Dim dm As Integer() = Loc_Dev.Regs("DM", 1)
         Dim pm As Integer() = Loc_Dev.Regs("D", 2)
-        Assert.Equal({355, 550, 123456}, {dm(860), dm(861), pm(100) + (pm(101) << 16)})
+        Assert.Equal({355, 550, 582, 123456}, {dm(860), dm(861), dm(871), pm(100) + (pm(101) << 16)})
     End Sub
 
     <Fact>

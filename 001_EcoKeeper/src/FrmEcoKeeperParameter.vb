@@ -42,13 +42,14 @@ Public Class FrmEcoKeeperParameter
         Dim tmpVal3 As Double
         Dim tmpVal4 As Double
 
-        ' Unit No.1 uses slots 1 and 2, and unit No.2 uses slots 11 and 12.
-        tmpVal1 = Val(G_EcoKeeperParameter(1))
-        tmpVal2 = Val(G_EcoKeeperParameter(2))
-        tmpVal3 = Val(G_EcoKeeperParameter(11))
-        tmpVal4 = Val(G_EcoKeeperParameter(12))
+        ' Unit No.1 uses slots 1 and 2, and unit No.2 uses slots 11 and 12. The slots hold the
+        ' command form (tenths in four digits, as sent and as EcoKeeperSetVal.ini keeps them).
+        tmpVal1 = Val(G_EcoKeeperParameter(1)) / 10
+        tmpVal2 = Val(G_EcoKeeperParameter(2)) / 10
+        tmpVal3 = Val(G_EcoKeeperParameter(11)) / 10
+        tmpVal4 = Val(G_EcoKeeperParameter(12)) / 10
 
-        ' Shown with one decimal, for example 50 is shown as "50.0".
+        ' Shown with one decimal, for example "0500" is shown as "50.0".
         txtItem01.Text = tmpVal1.ToString("0.0")
         txtItem02.Text = tmpVal2.ToString("0.0")
         txtItem03.Text = tmpVal3.ToString("0.0")
@@ -85,8 +86,8 @@ Public Class FrmEcoKeeperParameter
     Private Function DoChangeCheck() As Integer
         Dim ii As Integer
         For ii = 1 To 16
-            ' Compared as numbers through Val, so text that differs only in format, such as "10.0"
-            ' and "10", is not counted as a change.
+            ' Both hold the command form; compared as numbers through Val, so text that differs
+            ' only in format, such as "0100" and "100", is not counted as a change.
             If Val(G_EcoKeeperParameter(ii)) <> Val(G_EcoKeeperParameterSaveTemp(ii)) Then Return 1
         Next
         Return 0
