@@ -532,6 +532,7 @@ Module ModEcoKeeperFile
         Dim IntJ As Integer
         Dim IntD As Integer
         Dim strLine As String
+        Dim strPrevKey As String = ""   '前のレコードの積算値
 
         Try
             IntI = 0    '単にデータ数のカウント
@@ -582,10 +583,11 @@ Module ModEcoKeeperFile
 
                                             '前のレコードがない場合は前段が無意味なので抑止
                                             If T.Data(IntI - 1).YMD.Length = 8 Then
-                                                T.Data(IntI).DataValue(IntJ) = DoRetDiffStr(strKey, T.Data(IntI).DataValue(IntJ))
+                                                T.Data(IntI).DataValue(IntJ) = DoRetDiffStr(strKey, strPrevKey)
                                             Else
                                                 T.Data(IntI).DataValue(IntJ) = ""
                                             End If
+                                            strPrevKey = strKey
                                         Else
                                             T.Data(IntI).DataValue(IntJ) = strKey
                                         End If
