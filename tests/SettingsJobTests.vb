@@ -199,19 +199,39 @@ Public Class SettingsJobTests
         Assert.Equal({"1", "127.0.0.1"}, {Ini("System.ini", "UDP", "SENDUSE"), Ini("System.ini", "UDP", "SENDIP1")})
     End Sub
 
-    <Fact>
-    Public Sub LanguageSwitchShowsItem02CaptionsAndIsSavedOnMenuExit()
-        SetIni("System.ini", "LANGUAGE", "SELECT", "0")
-        DoStart()
+    ''' <summary>Picks English in the toolbar language box; its handler runs when the drop-down closes.</summary>
+    Private Sub PickEnglish()
         UI(Sub()
                G_Main.ToolStripComboBox1.SelectedIndex = 1
                GetType(ToolStripComboBox).GetMethod("OnDropDownClosed", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(G_Main.ToolStripComboBox1, {EventArgs.Empty})
            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub LanguageSwitchShowsItem02CaptionsAndIsSavedOnMenuExit()
+        SetIni("System.ini", "LANGUAGE", "SELECT", "0")
+        DoStart()
+        PickEnglish()
         Assert.Equal(Ini("ITEM02.INI", "MAINMENU", "ITEM12"), CStr(UI(Function() G_Main.ToolStripSplitButton1.Text)))
         Assert.Equal(Ini("ITEM02.INI", "MESSAGE", "GRAPHTTL01"), CStr(UI(Function() G_Main.BtnMode02.Text)))
         Assert.Equal("0", Ini("System.ini", "LANGUAGE", "SELECT"))
         DoQuit(AddressOf G_Main.終了ToolStripMenuItem.PerformClick)
         Assert.Equal("1", Ini("System.ini", "LANGUAGE", "SELECT"))
+    End Sub
+
+    <Fact>
+    Public Sub LanguageSwitchOnTheDayViewKeepsTheDaysRowsForThePreviousDay()
+        SetIni("System.ini", "SYSTEM", "DISPGRIDPASTDATA", "1")
+        SetIni("System.ini", "LANGUAGE", "SELECT", "0")
+        DoStart()
+        WaitUI(Function() G_Main.BtnSelect.Enabled)
+        UI(AddressOf G_Main.BtnMode03.PerformClick)
+        WaitUI(Function() G_Main.BtnPrev.Enabled)
+        PickEnglish()
+        UI(AddressOf G_Main.BtnPrev.PerformClick)
+        WaitUI(Function() G_Main.BtnPrev.Enabled)
+        Dim g As DataGridView = G_Main.DataGridView1
+        Assert.Equal({G_Item(1), G_SelectY & "/" & G_SelectM & "/" & G_SelectD, "23"}, UI(Function() {g.Columns(0).HeaderText, g.Rows(23).Cells(0).Value, g.Rows(23).Cells(1).Value}))
     End Sub
 
     <Fact>

@@ -115,8 +115,8 @@ Partial Public Class FrmMain
     Private Const C_PASTDATA_NUMDATA_DIFF As Integer = 31
 
     ''' <summary>
-    ''' -1 marks "no mode shown yet". A VB enum variable can hold a value that is not a declared
-    ''' member, so this should not match a real mode on the first comparison.
+    ''' -1 marks "no mode shown yet" (also set when a language change rebuilds the grid). A VB enum
+    ''' variable can hold a value that is not a declared member, so this matches no real mode.
     ''' </summary>
     Private Loc_LastTimeMode As BtnMenu = CType(-1, BtnMenu)
 

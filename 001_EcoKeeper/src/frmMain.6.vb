@@ -144,9 +144,9 @@ Partial Public Class FrmMain
         Dim intNumLine As Integer
 
         If G_DispGridValPastData = 0 Then Exit Sub
-        ' The grid is rebuilt only when the mode changes. The mode is stored before the Select, so
-        ' a mode that leaves through Case Else is also stored, and switching back to a past mode
-        ' afterwards rebuilds the grid.
+        ' The grid is rebuilt only when the mode changes, or after the language change has reset the
+        ' mode. The mode is stored before the Select, so a mode that leaves through Case Else is also
+        ' stored, and switching back to a past mode afterwards rebuilds the grid.
         If Loc_LastTimeMode = iMode Then Exit Sub
 
         Loc_LastTimeMode = iMode
@@ -493,6 +493,10 @@ Partial Public Class FrmMain
         DoInitLanguageForm()
         DoInitScreen_StatusTitle()
         DoDispDataGridViewInitKF()
+        ' The init leaves the trend's rows: the grid is built again for the view shown and refilled.
+        Loc_LastTimeMode = CType(-1, BtnMenu)
+        DoDispPastData_GRIDEXCHANGE(LocSelectMode)
+        DoDispPastData_GRIDDISP(1)
         DoDispKIRIKAEModeToolTip()
         DoDispTitle()
 
