@@ -104,15 +104,17 @@ Public Class DeviceTests
 
     <Fact>
     Public Sub OmronMetersAndThreeControllerBlocksArePolled()
-        DoSettings(sEco:="[Ch]" & vbLf & "BRName01=1" & vbLf & "BRPM101=1" & vbLf & "BRPM201=2" & vbLf & "[POWERMETER]" & vbLf & "SELECT=1" & vbLf &
+        DoSettings(sEco:="[Ch]" & vbLf & "BRName01=1" & vbLf & "BRPM101=2" & vbLf & "BRPM201=3" & vbLf & "[POWERMETER]" & vbLf & "SELECT=1" & vbLf &
                    "[ECOKEEPER]" & vbLf & "ADR01=2000" & vbLf & "LEN01=62" & vbLf & "ADR02=2100" & vbLf & "LEN02=2" & vbLf & "ADR03=2200" & vbLf & "LEN03=2" & vbLf)
-        Loc_Dev.Regs("C0", 1)(8) = 15 : Loc_Dev.Regs("C0", 2)(8) = 17   ' CompoWay/F variable 8: power
+        Loc_Dev.Regs("C0", 2)(8) = 15 : Loc_Dev.Regs("C0", 3)(8) = 17   ' CompoWay/F variable 8: power
         DoRun(Sub(frm)
                   DoOnline(frm)
-                  WaitFor(Function() DoDayLine("01") <> "" AndAlso DoDayLine("02") <> "" AndAlso Loc_Dev.Log.Contains("DM:1 R2200x2"))
+                  WaitFor(Function() DoDayLine("01") <> "" AndAlso DoDayLine("02") <> "" AndAlso Loc_Dev.Log.Contains("DM:1 R2200x2") AndAlso
+                                     UI(Function() {CStr(frm.DataGridView1.Rows(0).Cells(2).Value), CStr(frm.DataGridView1.Rows(0).Cells(4).Value)}.SequenceEqual({"15.00", "17.00"}) AndAlso
+                                                   Enumerable.Range(0, 32).Any(Function(i) clGlaph.ataiY(2, i) = 17)))
               End Sub)
-        Assert.Contains(",01,15.00,", DoDayLine("01"))
-        Assert.Contains(",02,17.00,", DoDayLine("02"))
+        Assert.Contains(",02,15.00,", DoDayLine("01"))
+        Assert.Contains(",03,17.00,", DoDayLine("02"))
         Assert.Contains(",01,25.0,", DoDayLine("00"))
         Assert.Contains("DM:1 R2100x2", Loc_Dev.Log)
     End Sub

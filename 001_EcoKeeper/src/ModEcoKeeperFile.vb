@@ -378,10 +378,7 @@ Module ModEcoKeeperFile
         '-----------------------------------------------------------------
         If dbg_PowerMeterNo > 0 Then
             strYYYYMMDD = sYYYYMMDD & ".TXT"
-            ' The folder number here is the unit number, whereas DoSaveEcoPowerMeterFile uses the
-            ' meter number. DoReadPowerMeterData looks in the meter-number folder, so both match
-            ' only when the two numbers are equal.
-            sFpath = DoMakePowerMaterDataFilePath(Mid(sDat, 1, 4), dbg_GOUKINo)
+            sFpath = DoMakePowerMaterDataFilePath(Mid(sDat, 1, 4), dbg_PowerMeterNo)
             sFileName = sFpath & strYYYYMMDD
             Call DoSave1FileCommon(C_FILETYPE_POWERMETR, sFileName, dbg_GOUKINo)
         End If

@@ -139,9 +139,6 @@ Module ModEcoKeeperPowerMeterData
                 intRET = 2
 
                 intPowerMeterNo = ModEcoKeeperFile.DoGetPowerMeterNoFromGOUKINo(intGOUKINo)
-                ' The looked-up number is replaced, so #POWERMETER# data always goes to columns 3
-                ' and 4.
-                intPowerMeterNo = 1
 
                 If DispTableCol = 1 Or DispTableCol = 2 Then
                     Select Case intPowerMeterNo

@@ -205,8 +205,8 @@ Module ModExcelOut
     End Sub
 
     ''' <summary>
-    ''' Record layout: date YYYYMMDD, time hhmmss, meter number 1 or 2, then kW, kWh, run hours
-    ''' 1 and 2. Returns 0 or minus the number of skipped records.
+    ''' Record layout: date YYYYMMDD, time hhmmss, meter number (imported) or station number 1 to 99
+    ''' (polled), then kW, kWh, run hours 1 and 2. Returns 0 or minus the number of skipped records.
     ''' </summary>
     Public Function DoMakeExcelReport_PrepareValFormat1(ByVal intSelectedYYYY As Integer, ByVal intSelectedMM As Integer) As Integer
         Dim intResult As Integer = 0
@@ -243,7 +243,7 @@ Module ModExcelOut
                 intResult -= 1
                 Continue For
             End If
-            If intNSTR < 1 Or intNSTR > 2 Then '' 計器No.
+            If intNSTR < 1 Or intNSTR > 99 Then '' 計器No.
                 intResult -= 1
                 Continue For
             End If
