@@ -14,6 +14,8 @@ Public Class MailFtpTests
     Private ReadOnly Loc_Dir As String = Path.Combine(Path.GetTempPath(), "mailftptest_" & Guid.NewGuid().ToString("N"))
     Private ReadOnly Loc_MyPath As String = KSPMyAppDir()       ' G_MyPath of the program started here
     Private ReadOnly Loc_RebootLog As String = Path.Combine(G_ExeDir, "ExitWindowsEx.log")
+    Private ReadOnly Loc_Data As String = "EcoKeeper1/2024"     ' in the data folder, as shipped FTP.INI's LOCALFOLDER names it
+    Private ReadOnly Loc_Srv As String = Path.Combine(Loc_Dir, "srv/")     ' the FTP server's root
     ' Module state the tests change, put back in Dispose.
     Private ReadOnly Loc_Fields() As FieldInfo = GetType(ModFTPUpload).GetFields().Concat(GetType(ModMailBaseInf).GetFields()).Concat(GetType(ModIF).GetFields()).Concat(
         {"G_MyPath", "G_SystemIniPath", "G_AutoEndHour", "G_AutoEndMinu", "G_AutoEndLastExeDate", "G_AutoRebootHour", "G_AutoRebootMinu", "G_AutoRebootLastExeDate"}.
@@ -35,9 +37,10 @@ Public Class MailFtpTests
             Loc_Fields(i).SetValue(Nothing, Loc_Values(i))
         Next
         Array.Copy(Loc_SendTo, G_SendTo, Loc_SendTo.Length)
-        For Each s As String In {"FTP.INI", "upload.txt", "ENDREBOOT.ini"}
+        For Each s As String In {"upload.txt", "ENDREBOOT.ini"}
             File.Delete(Path.Combine(Loc_MyPath, s))
         Next
+        If Directory.Exists(Loc_Data) Then Directory.Delete(Loc_Data, True)
         File.Delete(Loc_RebootLog)
         Directory.Delete(Loc_Dir, True)
     End Sub
@@ -76,18 +79,25 @@ Public Class MailFtpTests
         UI(Sub() GetType(FrmMain).GetField("Loc_TimeOutCounter2", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(G_Main, 1))
     End Sub
 
-    ' The data folder: a file at its top and a day file in a subfolder; the FTP server's root beside it.
-    Private Function MakeDataAndFtpServer() As String
-        Directory.CreateDirectory(Path.Combine(Loc_Dir, "data/2024/00"))
-        Directory.CreateDirectory(Path.Combine(Loc_Dir, "srv"))
-        File.WriteAllText(Path.Combine(Loc_Dir, "data/a.txt"), "a")
-        File.WriteAllText(Path.Combine(Loc_Dir, "data/2024/00/20240205.TXT"), "day")
-        StartServer("-m pyftpdlib -i 127.0.0.1 -p {0} -w -u user -P pass -d " & Path.Combine(Loc_Dir, "srv"))
-        Return Path.Combine(Loc_Dir, "srv/")
+    ' A file and a day file in the data folder, a loopback FTP server, the program started with the
+    ' shipped FTP.INI, and 基本設定 ▸ FTP基本設定 (licence BUNRUI1, which the trial has) with the
+    ' server, user and password entered.
+    Private Function StartWithFtpDialog() As FrmFTPSet
+        Directory.CreateDirectory(Loc_Data & "/00")
+        Directory.CreateDirectory(Loc_Srv)
+        File.WriteAllText(Loc_Data & "/a.txt", "a")
+        File.WriteAllText(Loc_Data & "/00/20240205.TXT", "day")
+        StartServer("-m pyftpdlib -i 127.0.0.1 -p {0} -w -u user -P pass -d " & Loc_Srv)
+        DoStart(30)
+        Dim dlg As FrmFTPSet = Open(Of FrmFTPSet)(AddressOf G_Main.FTP基本設定ToolStripMenuItem.PerformClick)
+        UI(Sub()
+               dlg.txtHostName.Text = "127.0.0.1:" & Loc_Port : dlg.txtUserID.Text = "user" : dlg.txtPassword.Text = "pass"
+           End Sub)
+        Return dlg
     End Function
 
-    Private Shared Function Uploaded(ByVal sSrv As String) As Boolean
-        Return File.Exists(sSrv & "a.txt") AndAlso File.Exists(sSrv & "2024/00/20240205.TXT") AndAlso File.ReadAllText(sSrv & "2024/00/20240205.TXT") = "day"
+    Private Function Uploaded() As Boolean
+        Return File.Exists(Loc_Srv & "2024/a.txt") AndAlso File.Exists(Loc_Srv & "2024/00/20240205.TXT") AndAlso File.ReadAllText(Loc_Srv & "2024/00/20240205.TXT") = "day"
     End Function
 
     <Fact>
@@ -163,35 +173,20 @@ Public Class MailFtpTests
 
     <Fact>
     Public Sub FtpDialogsTestRequestUploadsTheDataFolder()
-        Dim sSrv As String = MakeDataAndFtpServer()
-        WriteMyPathIni("FTP.INI", "[FTP]", "LOCALFOLDER=" & Path.Combine(Loc_Dir, "data"), "WINSCPEXE=" & Path.Combine(G_ExeDir, "WinSCP.exe"))
-        DoStart(30)
-        Try
-            ' 基本設定 ▸ FTP基本設定 (licence BUNRUI1, which the trial has), then the dialog's test button.
-            Dim dlg As FrmFTPSet = Open(Of FrmFTPSet)(AddressOf G_Main.FTP基本設定ToolStripMenuItem.PerformClick)
-            UI(Sub()
-                   dlg.txtHostName.Text = "127.0.0.1:" & Loc_Port : dlg.txtUserID.Text = "user" : dlg.txtPassword.Text = "pass"
-                   dlg.btnTESTUpload.PerformClick()
-               End Sub)
-            WaitFor(Function() Uploaded(sSrv))
-        Finally
-            DoQuit()
-        End Try
+        Dim dlg As FrmFTPSet = StartWithFtpDialog()
+        UI(Sub() dlg.btnTESTUpload.PerformClick())
+        WaitFor(AddressOf Uploaded)
     End Sub
 
     <Fact>
     Public Sub FtpUploadRunsAtTheDailyTime()
-        Dim sSrv As String = MakeDataAndFtpServer()
+        Dim dlg As FrmFTPSet = StartWithFtpDialog()
         Dim d As Date = NowAwayFromMinuteEnd()
-        WriteMyPathIni("FTP.INI", "[FTP]", "HOSTNAME=127.0.0.1:" & Loc_Port, "USERID=user", "PASSWORD=pass",
-                    "LOCALFOLDER=" & Path.Combine(Loc_Dir, "data"), "WINSCPEXE=" & Path.Combine(G_ExeDir, "WinSCP.exe"),
-                    "AUTOWITHTIME=1", "AUTOHOUR=" & d.Hour, "AUTOMINUTE=" & d.Minute)
-        DoStart(30)
-        Try
-            WaitFor(Function() Uploaded(sSrv))
-        Finally
-            DoQuit()
-        End Try
+        UI(Sub()
+               dlg.chkTimeAutoExe.Checked = True : dlg.txtHour.Text = d.Hour.ToString() : dlg.txtMinute.Text = d.Minute.ToString()
+               dlg.btnOK.PerformClick()
+           End Sub)
+        WaitFor(AddressOf Uploaded)
         Assert.Contains("AUTODONEDATE=" & d.ToString("yyyyMMdd"), File.ReadAllText(Path.Combine(Loc_MyPath, "FTP.INI")))
     End Sub
 
