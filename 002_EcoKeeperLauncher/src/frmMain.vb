@@ -1,4 +1,4 @@
-﻿Imports EcoKeeperLauncher.KSPBAS1
+Imports EcoKeeperLauncher.KSPBAS1
 Imports EcoKeeperLauncher.ModLaunch
 Imports EcoKeeperLauncher.ModMain
 
