@@ -20,7 +20,7 @@ Public Class SettingsJobTests
         Try
             DoEnd()
         Finally
-            G_Language = 0 : G_DebugLog1 = 0 : G_DebugLog2 = 0 : G_RootDir = Loc_Root
+            G_Language = 0 : G_DebugLog1 = 0 : G_DebugLog2 = 0 : G_AutoOnlineMode = 0 : G_RootDir = Loc_Root
         End Try
     End Sub
 
