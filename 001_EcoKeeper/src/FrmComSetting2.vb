@@ -16,9 +16,10 @@ Public Class FrmComSetting2
 
     Private Sub DoSubmit()
         G_COM_Valid2 = 0
-        ' A port must be selected. With none selected, SelectedItem is Nothing and ToString throws
-        ' before anything is stored.
-        G_RS_Com_2 = ListBox1.SelectedItem.ToString
+        ' With no port selected, SelectedItem is Nothing and G_RS_Com_2 keeps its earlier value.
+        If ListBox1.SelectedItem IsNot Nothing Then
+            G_RS_Com_2 = ListBox1.SelectedItem.ToString
+        End If
         ' These indices follow the order the speeds are added in DoSetItems. With no selection
         ' (-1), G_RS_Disc_2 keeps its earlier value.
         Select Case ListBox2.SelectedIndex
