@@ -261,7 +261,7 @@ Public Class FrmEcoKeeperParameter
             '0は含まない
             tmpCH = Convert.ToInt32(Val(G_GOUKINumber(G_CH)))
             ' Blank text is rejected separately because Val of "" is 0.
-            If G_GOUKINumber(G_CH) = "" Or tmpCH > 99 Then
+            If G_GOUKINumber(G_CH) = "" Or tmpCH < 1 Or tmpCH > 99 Then
                 MsgBox(Loc_MSG_ECOKEEPER_PARASET_ERR02, MsgBoxStyle.OkOnly, Me.Text)              '[号機No.が間違っています。]
                 CmdSubmit.Enabled = True
                 Exit Sub
