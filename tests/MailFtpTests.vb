@@ -181,6 +181,8 @@ Public Class MailFtpTests
     <Fact>
     Public Sub FtpUploadRunsAtTheDailyTime()
         Dim dlg As FrmFTPSet = StartWithFtpDialog()
+        UI(Sub() dlg.txtHour.Text = "99999999999")
+        Assert.Equal("正しい値を入れてください。", MsgText(AddressOf dlg.btnOK.PerformClick))
         Dim d As Date = NowAwayFromMinuteEnd()
         UI(Sub()
                dlg.chkTimeAutoExe.Checked = True : dlg.txtHour.Text = d.Hour.ToString() : dlg.txtMinute.Text = d.Minute.ToString()

@@ -49,8 +49,8 @@ Public Class FrmFTPSet
 
         ' Val reads only the leading number, so empty or non-numeric text becomes 0 and passes the
         ' range check. For example, "7x" gives 7.
-        Loc_AutoHour = Val(txtHour.Text.Trim)
-        Loc_AutoMinu = Val(txtMinute.Text.Trim)
+        Loc_AutoHour = Math.Max(-1.0, Math.Min(Val(txtHour.Text.Trim), 24.0))
+        Loc_AutoMinu = Math.Max(-1.0, Math.Min(Val(txtMinute.Text.Trim), 60.0))
 
         If Loc_AutoHour < 0 Or Loc_AutoHour > 23 Then
             Call DoDispErr1()
