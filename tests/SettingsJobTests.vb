@@ -179,6 +179,10 @@ Public Class SettingsJobTests
         UI(Sub() frm2.txtIPADR.Text = " ")
         Assert.Equal(ModMessageMsg.Msg_E_003, MsgText(AddressOf frm2.btnOK.PerformClick))
         UI(Sub()
+               frm2.txtIPADR.Text = "127.0.0.1" : frm2.txtPortNo.Text = "0"
+           End Sub)
+        Assert.Equal(G_MSG_COMMON_INPUTNG, MsgText(AddressOf frm2.btnOK.PerformClick))
+        UI(Sub()
                frm2.txtIPADR.Text = "127.0.0.1" : frm2.txtPortNo.Text = "50100"
            End Sub)
         Submit(frm2, AddressOf frm2.btnOK.PerformClick)

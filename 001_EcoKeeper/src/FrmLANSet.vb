@@ -33,8 +33,12 @@ Public Class FrmLANSet
         End If
 
 
-        ' Val takes the leading number, so "50a" gives 50 and empty text gives 0.
-        Loc_PortNo = Val(txtPortNo.Text)
+        ' The port must be a whole number from 1 to 65535.
+        If Not Integer.TryParse(txtPortNo.Text.Trim(), Loc_PortNo) OrElse Loc_PortNo < 1 OrElse Loc_PortNo > 65535 Then
+            MsgBox(G_MSG_COMMON_INPUTNG, MsgBoxStyle.Exclamation, Me.Text)
+            txtPortNo.Focus()
+            Return -1
+        End If
 
         Return 0
 
