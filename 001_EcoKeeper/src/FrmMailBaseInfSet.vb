@@ -41,6 +41,30 @@ Public Class FrmMailBaseInfSet
 
     'Get Screen Data
     Private Function DoGetScreenData() As Integer
+        '入力チェック
+        If tbxSMTPHOST.Text.Trim = "" Then
+            ' Checks stop at the first empty field and focus it; the globals are only
+            ' overwritten with the trimmed input once every check passes.
+            MsgBox(Loc_MSG01, MsgBoxStyle.Exclamation, Text)
+            tbxSMTPHOST.Focus()
+            Return -1
+        End If
+        If tbxSMTPUSER.Text.Trim = "" Then
+            MsgBox(Loc_MSG02, MsgBoxStyle.Exclamation, Text)
+            tbxSMTPUSER.Focus()
+            Return -1
+        End If
+        If tbxSMTPPASS.Text.Trim = "" Then
+            MsgBox(Loc_MSG03, MsgBoxStyle.Exclamation, Text)
+            tbxSMTPPASS.Focus()
+            Return -1
+        End If
+        If tbxFROMMAILADR01.Text.Trim = "" Then
+            MsgBox(Loc_MSG04, MsgBoxStyle.Exclamation, Text)
+            tbxFROMMAILADR01.Focus()
+            Return -1
+        End If
+
         'SMTPポート
         G_SendFrSMTPPORT = cmbSMTPPort.SelectedIndex
         'SMTPホスト
@@ -51,30 +75,6 @@ Public Class FrmMailBaseInfSet
         G_FromPassword = tbxSMTPPASS.Text.Trim
         'メールアドレス
         G_FromMailAdr = tbxFROMMAILADR01.Text.Trim
-
-        '入力チェック
-        If G_SendFrSMTP = "" Then
-            ' Checks stop at the first empty field and focus it, but the globals above were
-            ' already overwritten with the trimmed input.
-            MsgBox(Loc_MSG01, MsgBoxStyle.Exclamation, Text)
-            tbxSMTPHOST.Focus()
-            Return -1
-        End If
-        If G_FromUser = "" Then
-            MsgBox(Loc_MSG02, MsgBoxStyle.Exclamation, Text)
-            tbxSMTPUSER.Focus()
-            Return -1
-        End If
-        If G_FromPassword = "" Then
-            MsgBox(Loc_MSG03, MsgBoxStyle.Exclamation, Text)
-            tbxSMTPPASS.Focus()
-            Return -1
-        End If
-        If G_FromMailAdr = "" Then
-            MsgBox(Loc_MSG04, MsgBoxStyle.Exclamation, Text)
-            tbxFROMMAILADR01.Focus()
-            Return -1
-        End If
 
         Return 0
     End Function
