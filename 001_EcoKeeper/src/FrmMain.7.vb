@@ -928,6 +928,7 @@ Partial Public Class FrmMain
             tmrTCP.Enabled = True
         Catch ex As Exception
             KSPWrite_Logging(G_MyLOGLevelNow, 2, "ERR:frmMain.DoTCPOpen:" & ex.Message)
+            If objTcpClient IsNot Nothing Then objTcpClient.Close()
             DoTCPClose()
 
         End Try
@@ -966,10 +967,9 @@ Partial Public Class FrmMain
         Dim iLen As Integer
         Dim bytTmp As Byte()
 
-        ' SerialPort raises DataReceived on a secondary thread, not the UI thread, so this handler
-        ' and DoProtocol_Rcv1Proc run off the UI thread. The RCV1 lamp count goes up once per
-        ' event, not once per byte.
-        DoCountUpComStatus_RCV1()
+        ' SerialPort raises DataReceived on a secondary thread, not the UI thread, so the bytes
+        ' are read here and the count and DoProtocol_Rcv1Proc run on the UI thread. The RCV1 lamp
+        ' count goes up once per event, not once per byte.
 
         '/* Serial-PortÇê⁄ë± */
         iLen = SerialPort1.BytesToRead
@@ -978,11 +978,18 @@ Partial Public Class FrmMain
         ReDim bytTmp(0 To iLen - 1)
         SerialPort1.Read(bytTmp, 0, iLen)
 
-        indexsize = bytTmp.Length - 1
-        For i = 0 To indexsize
-            iRetHDR = DoProtocol_Rcv1Proc(bytTmp(i))
+        Try
+            Me.BeginInvoke(New Action(Sub()
+                                          DoCountUpComStatus_RCV1()
+                                          indexsize = bytTmp.Length - 1
+                                          For i = 0 To indexsize
+                                              iRetHDR = DoProtocol_Rcv1Proc(bytTmp(i))
 
-        Next
+                                          Next
+                                      End Sub))
+        Catch ex As InvalidOperationException
+            ' The window is gone (the form is closing), so the bytes are dropped.
+        End Try
 
     End Sub
 
