@@ -195,6 +195,27 @@ Public Class FrmMaintenanceSet2
             txtTEMPScalFlag.Focus()
             Return -1
         End If
+
+        If AtmpENDHOUR <> "" AndAlso Convert.ToInt32(AtmpENDHOUR) > 24 Then        ' 24: no automatic end (G_AutoEndHour)
+            Call DoErrMsg1()
+            txtENDHOUR.Focus()
+            Return -1
+        End If
+        If AtmpENDMINU <> "" AndAlso Convert.ToInt32(AtmpENDMINU) > 59 Then
+            Call DoErrMsg1()
+            txtENDMINU.Focus()
+            Return -1
+        End If
+        If AtmpREBOOTHOUR <> "" AndAlso Convert.ToInt32(AtmpREBOOTHOUR) > 23 Then
+            Call DoErrMsg1()
+            txtREBOOTHOUR.Focus()
+            Return -1
+        End If
+        If AtmpREBOOTMINU <> "" AndAlso Convert.ToInt32(AtmpREBOOTMINU) > 59 Then
+            Call DoErrMsg1()
+            txtREBOOTMINU.Focus()
+            Return -1
+        End If
         ' OK
         If AtmpENDHOUR = "" Then
             Loc_AutoEndHour = -1
