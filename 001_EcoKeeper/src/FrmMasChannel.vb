@@ -75,8 +75,8 @@ Public Class FrmMasChannel
         svBunrui = 1
 
         ' Val returns 0 for blank or non-numeric text, so such input fails this range check.
-        If iChNo > 99 Or iChNo < 1 Then
-            MsgBox("Ch番号は１～９９までの数値を入力してください", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, Me.Text)
+        If iChNo > GC_Ch_Max Or iChNo < 1 Then
+            MsgBox("Ch番号は１～" & GC_Ch_Max & "までの数値を入力してください", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, Me.Text)
             Exit Sub
         End If
 
@@ -115,8 +115,8 @@ ChNameNothing:
         sChName = ""
         sBrName = ""
 
-        If iChNo > 99 Or iChNo < 1 Then
-            MsgBox("Ch番号は１～９９までの数値を入力してください", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, Me.Text)
+        If iChNo > GC_Ch_Max Or iChNo < 1 Then
+            MsgBox("Ch番号は１～" & GC_Ch_Max & "までの数値を入力してください", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, Me.Text)
             Exit Sub
         End If
 
