@@ -97,7 +97,7 @@ Public Class FrmReadCSVNew
         DoClearDisp()
         iCnt = 0
         Try
-            Dim reader As StreamReader =
+            Using reader As StreamReader =
                    New StreamReader(sCSVFullPath, System.Text.Encoding.Default)
             Do While reader.Peek() >= 0
                 s = reader.ReadLine()
@@ -137,23 +137,28 @@ Public Class FrmReadCSVNew
                 iCnt = iCnt + 1
                 ' Reading stops at 2000 data lines.
                 If iCnt > C_MAXLINE_LISTBOX Then
+                    iCnt = C_MAXLINE_LISTBOX
                     DoErrMsg5()
                     Exit Do
                 End If
                 DoDisp1(s)
             Loop
             reader.Close()
+            End Using
             ' Stays -1 unless the loop finished without an exception.
             iRtn = 0
         Catch ex As Exception
-            DoDisp1(LOC_MSG_ERR05)
-            DoDisp1(ex.Message)
+            DoClearDisp()
+            iCnt = 0
+            MsgBox(LOC_MSG_ERR05 & vbCrLf & ex.Message, MsgBoxStyle.Exclamation, Me.Text)
             iRtn = -11
         End Try
 
         ' *** データなし ***
         If iCnt < 1 Then
-            DoDisp1(LOC_MSG_ERR04)
+            If iRtn = 0 Then
+                DoErrMsg4()
+            End If
         Else
             ' Shows the month found in the file, and this is the month Save uses.
             DoDispScreen1()
