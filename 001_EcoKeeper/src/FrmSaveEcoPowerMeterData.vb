@@ -171,7 +171,7 @@ Public Class FrmSaveEcoPowerMeterData
 
         Me.Icon = G_MyIcon
 
-        Me.Text = G_MSG_READCSV2_TITLE
+        Me.Text = G_MSG_SAVEECOPOWERMETERDATA_TITLE
 
         Call KSPCenterForm(Me)
 
