@@ -177,6 +177,9 @@ CommonErr:
         '**********************************************************************
         '|   Log Nameº¼Ş¯¸ÌÊß½¾¯Ä·Ş¬İËºİ
         '**********************************************************************
+        If AdmLogs(2).FileName = "" Then
+            Exit Sub
+        End If
         byte_logfilename = My.Application.Info.DirectoryPath + "\" + AdmLogs(2).FileName + "-" + CStr(AdmLogs(2).NowGeneration) + ".log"
         On Error GoTo CommonErr
         ' A nonzero result means the file is missing, so it is created before appending.
@@ -352,12 +355,14 @@ CommonErr:
         '|   º¼Ş¯¸Û³ÌŞ¨ÌŞºĞ²İ¸Ø±¾ÏÀ°
         '**********************************************************************
         Dim int_retcd As Integer
+        Dim lng_filelen As Long = 0
         byte_filename = My.Application.Info.DirectoryPath + "\" + AdmLogs(LogID).FileName + "-" + CStr(AdmLogs(LogID).NowGeneration) + ".log"
         ' 
         On Error GoTo CommonErr
         ' Rotation happens only when the size strictly exceeds the limit. A missing file makes
-        ' FileLen fail, and the error is resumed past.
-        If FileLen(byte_filename) > AdmLogs(LogID).Filesize Then
+        ' FileLen fail, and the error is resumed past with the length left at 0.
+        lng_filelen = FileLen(byte_filename)
+        If lng_filelen > AdmLogs(LogID).Filesize Then
             '*  ·Øİİé°İ½–¼Ë°¼Ş¯¸Ì§²Ù¼Ş¬¨À°Ìß1¬ìİÄ
             AdmLogs(LogID).NowGeneration = AdmLogs(LogID).NowGeneration + 1
             ' With FileGeneration 3 the suffix cycles 1, 2, 3, 1.
@@ -406,9 +411,7 @@ CommonErr:
     End Function
 
     Private Function KSPUnitToNum(ByRef Unit As String) As Integer
-        ' Unit letters are case-sensitive. Anything not one character long counts as K. A single
-        ' character other than B, K, M or G returns 0, which makes Filesize 0 and rotates after
-        ' every write.
+        ' Unit letters are case-sensitive. Anything other than B, K, M or G counts as K.
         If Len(Unit) <> 1 Then
             KSPUnitToNum = 1024
         Else
@@ -420,6 +423,8 @@ CommonErr:
                 KSPUnitToNum = 1048576
             ElseIf Unit = "G" Then
                 KSPUnitToNum = 1072693248
+            Else
+                KSPUnitToNum = 1024
             End If
         End If
 
