@@ -90,7 +90,7 @@ Module ModDEBUG
         Dim append As Boolean = False
         ' Any exception while writing is caught and dropped, and the caller gets no signal.
         Try
-            Dim file As New System.IO.StreamWriter(sFileName, append, System.Text.Encoding.GetEncoding(G_enc_sjis))
+            Using file As New System.IO.StreamWriter(sFileName, append, System.Text.Encoding.GetEncoding(G_enc_sjis))
 
             Dim iCnt As Integer
             Dim sLine As String
@@ -110,7 +110,7 @@ Module ModDEBUG
                     & "  Num= " & Loc_DBG_MULTIPURPOSENum2(iCnt).ToString
                 file.WriteLine(sLine)
             Next iCnt
-            file.Close()
+            End Using
         Catch ex As Exception
         End Try
     End Sub
@@ -160,7 +160,7 @@ Module ModDEBUG
         sFileName = G_MyPath & "\" & KSPBAS1.KSPToday2() & KSPBAS1.KSPTime() & C_FILENAME_SNDSEQ_WithoutDateTime
         Dim append As Boolean = False
         Try
-            Dim file As New System.IO.StreamWriter(sFileName, append, System.Text.Encoding.GetEncoding(G_enc_sjis))
+            Using file As New System.IO.StreamWriter(sFileName, append, System.Text.Encoding.GetEncoding(G_enc_sjis))
 
             Dim iCnt As Integer
             Dim sLine As String
@@ -178,7 +178,7 @@ Module ModDEBUG
                     & "  Num= " & Loc_DBG_SndSeqNum2(iCnt).ToString
                 file.WriteLine(sLine)
             Next iCnt
-            file.Close()
+            End Using
         Catch ex As Exception
         End Try
     End Sub
