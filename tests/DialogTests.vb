@@ -60,7 +60,12 @@ Public Class DialogTests
         Logging.KSPLoggingInit()    ' Logging.ini beside EcoKeeper.exe: log 4 is the event log
         Try
             G_DebugLog1 = 1
-            ModEcoKeeperAlarm.DoAlarmOn(1, 2, "20240205", "101500")
+            ' A receiver listens on the alarm's port on this machine.
+            Using rcv As New System.Net.Sockets.UdpClient(50001)
+                rcv.Client.ReceiveTimeout = 2000
+                ModEcoKeeperAlarm.DoAlarmOn(1, 2, "20240205", "101500")
+                Assert.EndsWith(",1,1,2,20240205,101500", System.Text.Encoding.UTF8.GetString(rcv.Receive(Nothing)))
+            End Using
             Using frm As New frmAlmRireki
                 frm.Show()
                 Dim itm = frm.lvAlarm.Items(frm.lvAlarm.Items.Count - 1)

@@ -291,7 +291,6 @@ Module ModEcoKeeperAlarm
     Public Sub DoAlarmUDP(ByVal siMsg As String)
         Dim siRecvIP As String = "localhost"    '受信(LOCALHOST)
         Dim sRecvPort As Integer = 50001
-        Dim siSendPort As Integer = 50001
         Dim udpEnc As System.Text.Encoding = System.Text.Encoding.UTF8
 
         ' The number is taken before the increment, so the first message after start carries
@@ -304,9 +303,9 @@ Module ModEcoKeeperAlarm
         End If
         Try
             Dim sendBytes As Byte()
-            ' Binds local port 50001, the same number as the destination. If the bind fails,
-            ' nothing is sent, the error is dropped, and the sequence number has already advanced.
-            Dim udp As New System.Net.Sockets.UdpClient(siSendPort)
+            ' Uses a local port chosen by the system, so it does not collide with a listener on the
+            ' destination port. If sending fails, the error is logged, and the sequence number has already advanced.
+            Dim udp As New System.Net.Sockets.UdpClient()
             ' The same datagram is sent three times under one sequence number, since UDP does not
             ' guarantee delivery. A listener can receive up to three copies of each event.
             sendBytes = udpEnc.GetBytes(siShubMsg)
@@ -319,6 +318,7 @@ Module ModEcoKeeperAlarm
             udp.Close()
 
         Catch ex As System.Exception
+            KSPWrite_Logging(G_MyLOGLevelERR, 2, "ERR:ModEcoKeeperAlarm.DoAlarmUDP:" & ex.Message & " [" & siShubMsg & "]")
         End Try
 
     End Sub
