@@ -47,7 +47,7 @@ Module ModEcoKeeperCSV
         Try
             ' Read with the system default ANSI code page, while DoSave1CSVFileCommon writes
             ' shift_jis.
-            Dim reader As New System.IO.StreamReader(sFileFullPath, System.Text.Encoding.Default)
+            Using reader As New System.IO.StreamReader(sFileFullPath, System.Text.Encoding.Default)
             While reader.Peek() >= 0
                 sDat = reader.ReadLine()
                 ' Lines shorter than 4 characters are skipped without being counted or kept.
@@ -107,6 +107,7 @@ Module ModEcoKeeperCSV
                 'テキストファイルからの読み込み処理
             End While
             reader.Close()
+            End Using
 
         Catch ex As Exception
         End Try
@@ -126,7 +127,7 @@ Module ModEcoKeeperCSV
 
             ' Overwrites any existing file. For intType other than 1, comments come first, then
             ' one line for each slot 0 to 23, written even when blank.
-            Dim file As New System.IO.StreamWriter(sFileName, False, System.Text.Encoding.GetEncoding("shift_jis"))
+            Using file As New System.IO.StreamWriter(sFileName, False, System.Text.Encoding.GetEncoding("shift_jis"))
             Dim iPnt As Integer
 
             Dim iCmtCnt As Integer
@@ -145,6 +146,7 @@ Module ModEcoKeeperCSV
             Next iPnt
 
             file.Close()
+            End Using
         Catch ex As Exception
         End Try
         Exit Sub
