@@ -60,8 +60,8 @@ Module ModAutoRun
         '
         product_name = Application.ProductName
         regkey = Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", True)
-        ' DeleteValue without a throw flag raises ArgumentException when the entry is absent.
-        Call regkey.DeleteValue(product_name)
+        ' DeleteValue with the throw flag off does nothing when the entry is absent.
+        Call regkey.DeleteValue(product_name, False)
         Call regkey.Close()
     End Sub
 
