@@ -430,12 +430,13 @@ EndLine:
 
         wDef = CStr(iDef)
 
-        ' Text that CLng cannot convert raises an error and the function returns 0, not iDef.
+        ' Text that CLng cannot convert raises an error and the function returns iDef.
         wRtc = CLng(DoGetIniString(iSec, iKey, wDef, iniFllPath))
         Return wRtc
 
         Exit Function
 EndLine:
+        Return iDef
     End Function
     '##################################################################################
     '
