@@ -390,6 +390,7 @@ L1:
         Exit Function
 L2:
         intRet = -1
+        If iRetFF <> 0 Then FileClose(iRetFF)
         Resume L1
     End Function
 
@@ -438,6 +439,7 @@ L1:
         Exit Function
 L2:
         intRet = -1
+        If iRetFF <> 0 Then FileClose(iRetFF)
         Resume L1
     End Function
     ''' <summary>
