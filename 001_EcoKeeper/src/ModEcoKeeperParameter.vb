@@ -181,7 +181,7 @@ Module ModEcoKeeperParameter
                 Case 4
                     DoRetStrValEcoKeeper2 = Format(tmpVal, "0.0000")
                 Case 5
-                    DoRetStrValEcoKeeper2 = Format(tmpVal, "0.0000")
+                    DoRetStrValEcoKeeper2 = Format(tmpVal, "0.00000")
                 Case Else
                     DoRetStrValEcoKeeper2 = Format(tmpVal, "0.0")
             End Select
