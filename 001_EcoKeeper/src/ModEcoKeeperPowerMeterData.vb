@@ -27,6 +27,7 @@ Module ModEcoKeeperPowerMeterData
         Dim intPowerMeterNo As Integer
 
         Dim sRCVBuf As String
+        Dim sField As String
         Dim intRET As Integer = 0
 
         Dim i As Integer
@@ -73,7 +74,7 @@ Module ModEcoKeeperPowerMeterData
 
             If DispTableCol = 1 Then
 
-                For i = 1 To 14
+                For i = 1 To 24
                     G_DispTableData(i) = ""
                 Next
 
@@ -121,16 +122,18 @@ Module ModEcoKeeperPowerMeterData
 
                     If intStartCol1 > 0 And intEndCol1 > 0 Then
                         For i = intStartCol1 To intEndCol1
+                            sField = KSPBAS1.KspGetField(StartPosi, sKOUSEIGYONO)
                             If G_DispTableData(i) = "" Then
-                                G_DispTableData(i) = KSPBAS1.KspGetField(StartPosi, sKOUSEIGYONO)
+                                G_DispTableData(i) = sField
                             End If
                         Next
                     End If
 
                     If intStartCol2 > 0 And intEndCol2 > 0 Then
                         For i = intStartCol2 To intEndCol2
+                            sField = KSPBAS1.KspGetField(StartPosi, sKOUSEIGYONO)
                             If G_DispTableData(i) = "" Then
-                                G_DispTableData(i) = KSPBAS1.KspGetField(StartPosi, sKOUSEIGYONO)
+                                G_DispTableData(i) = sField
                             End If
                         Next
                     End If
