@@ -30,15 +30,15 @@ Module ModEcoKeeperSim
         If G_EcoKeeperSimMode = 0 Then Exit Sub
         If Trim(G_GOUKINumber(intCH)) <> "" Then
             intNo = Val(G_GOUKINumber(intCH))
-            DoMakeSimulationData_SUB(Loc_MeasureDate, Loc_MeasureTime, intNo)
+            DoMakeSimulationData_SUB(Loc_MeasureDate, Loc_MeasureTime, intNo, intCH)
         End If
         If Trim(G_GOUKINumberPM1(intCH)) <> "" Then
             intNo = Val(G_GOUKINumberPM1(intCH))
-            DoMakeSimulationData_SUB(Loc_MeasureDate, Loc_MeasureTime, intNo)
+            DoMakeSimulationData_SUB(Loc_MeasureDate, Loc_MeasureTime, intNo, intCH)
         End If
         If Trim(G_GOUKINumberPM2(intCH)) <> "" Then
             intNo = Val(G_GOUKINumberPM2(intCH))
-            DoMakeSimulationData_SUB(Loc_MeasureDate, Loc_MeasureTime, intNo)
+            DoMakeSimulationData_SUB(Loc_MeasureDate, Loc_MeasureTime, intNo, intCH)
         End If
 
     End Sub
@@ -97,9 +97,8 @@ Module ModEcoKeeperSim
     ''' so if the number is in several slots, PM2 wins over PM1, which wins over main. A number that
     ''' matches no slot sends nothing.
     ''' </summary>
-    Public Sub DoMakeSimulationData_SUB(ByVal sMeasureDate As String, ByVal sMeasureTime As String, ByVal intGOUKINo As Integer)
+    Public Sub DoMakeSimulationData_SUB(ByVal sMeasureDate As String, ByVal sMeasureTime As String, ByVal intGOUKINo As Integer, ByVal intCH As Integer)
         Dim i As Integer
-        Dim intOneType As Integer = 1
         Dim intFlag As Integer
         Dim Loc_SimulTmp As String
         '==========================
@@ -109,8 +108,8 @@ Module ModEcoKeeperSim
 
         intFlag = -1
 
-        ' Only channel 1 is searched, whatever channel the caller started from.
-        i = intOneType
+        ' Only the caller's channel is searched.
+        i = intCH
         If Trim(G_GOUKINumber(i)) <> "" Then
             If intGOUKINo = Val(G_GOUKINumber(i)) Then
                 intFlag = CLoc_GOUKI_POWERMETER
