@@ -37,11 +37,12 @@ Module ModEcoKeeperUDP_OLD
         Dim remotePort As Integer = intPort
         Dim localPort As Integer = 0
         ' Port 0 lets the operating system pick a free local port.
-        Dim udp As UdpClient = New UdpClient(localPort)
+        Using udp As UdpClient = New UdpClient(localPort)
 
-        Dim sendBytes As Byte()
-        sendBytes = enc.GetBytes(strData)
-        udp.Send(sendBytes, sendBytes.Length, remoteHostName, remotePort)
+            Dim sendBytes As Byte()
+            sendBytes = enc.GetBytes(strData)
+            udp.Send(sendBytes, sendBytes.Length, remoteHostName, remotePort)
+        End Using
     End Sub
 
 End Module
