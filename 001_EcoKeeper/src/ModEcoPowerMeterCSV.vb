@@ -31,7 +31,7 @@ Module ModEcoPowerMeterCSV
 
 
         Try
-            Dim reader As System.IO.StreamReader = New System.IO.StreamReader(sFileFullPath, System.Text.Encoding.Default)
+            Using reader As System.IO.StreamReader = New System.IO.StreamReader(sFileFullPath, System.Text.Encoding.Default)
             While reader.Peek() >= 0
                 Dim stBuffer As String = reader.ReadLine
                 ' Lines shorter than 4 characters are skipped and are not kept as comments.
@@ -77,7 +77,7 @@ Module ModEcoPowerMeterCSV
                 End If
 NextJmp:
             End While
-            reader.Close()
+            End Using
 
         Catch ex As Exception
             ' 例外が発生した時の処理
