@@ -200,8 +200,8 @@ Module ModExcelOut
         Else
             G_PowerReductionRate = 0
         End If
-        ' dlbSUM is reset for every day, so here it holds only the kWh total of the last day.
-        G_PowerReductionAmount = dlbSUM * G_XLS_ElectricityUnitPrice
+        ' The amount is the conventional minus the measured value used for the reduction rate, times the unit price.
+        G_PowerReductionAmount = (G_ConventionalOpeMomentaryPower - G_PowerSavControlOpe) * G_XLS_ElectricityUnitPrice
     End Sub
 
     ''' <summary>
@@ -228,6 +228,7 @@ Module ModExcelOut
         intCounter = 0
         For i As Integer = 1 To intNUMMONTHDATA
             strDATA = G_XLS_MONTHDATA(i)
+            G_XLS_YMDH(i, 3) = 0
             ' Reset so that field reading starts at the beginning of each record.
             intPtr = 1
             strDateYYYY = KspGetField(intPtr, strDATA)
@@ -313,6 +314,7 @@ Module ModExcelOut
         intNUMMONTHDATA = G_XLS_NUMMONTHDATA
         For i = 1 To intNUMMONTHDATA
             strDATA = G_XLS_MONTHDATA(i)
+            G_XLS_YMDH(i, 3) = 0
             intPtr = 1
             strDateYYYY = KspGetField(intPtr, strDATA)
             strTIME = KspGetField(intPtr, strDATA)
