@@ -95,7 +95,7 @@ Module ModMail
 
         ' Title and body travel as one quoted argument, joined by a comma. Example: title "T" and
         ' body "B" become "T,B" with the quotes.
-        sMailBody = """" & sTitle & "," & sMailBody & """"      '2021.10.04
+        sMailBody = DoQuoteArg(sTitle & "," & sMailBody)      '2021.10.04
         sp = Space$(1)
         ' The sender gets three space-separated arguments in this order: fixed tag, quoted
         ' recipient list, quoted title and body.
@@ -149,6 +149,29 @@ Module ModMail
         Next
 
         DoRetMailSendTo4Disp = sMailSndTO
+    End Function
+
+    '---------------------------------------------------------
+    '  引数を引用符で囲む（内部の引用符と直前の\をエスケープ）
+    '---------------------------------------------------------
+    Private Function DoQuoteArg(ByVal sArg As String) As String
+        Dim sb As New System.Text.StringBuilder()
+        Dim iSlash As Integer = 0
+        sb.Append(""""c)
+        For Each c As Char In sArg
+            If c = "\"c Then
+                iSlash += 1
+            Else
+                If c = """"c Then
+                    sb.Append("\"c, iSlash + 1)
+                End If
+                iSlash = 0
+            End If
+            sb.Append(c)
+        Next
+        sb.Append("\"c, iSlash)
+        sb.Append(""""c)
+        Return sb.ToString()
     End Function
     '   2016.10.21 ADD END =================================================
 
