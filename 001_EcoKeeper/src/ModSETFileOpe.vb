@@ -17,9 +17,12 @@ Module ModSETFileOpe
         ' The current value is passed as the default, so a missing key keeps the address already
         ' held.
         G_SendIP = KSPDoGetIniString(DefSection, "IPADR", G_SendIP, sINIFilePath)
-        ' Convert.ToInt32 throws on non-numeric PORTNO text, unlike the Val parse used for
+        ' Empty or non-numeric PORTNO text keeps the port already held, unlike the Val parse used for
         ' COM_TCP.
-        G_SendPortNo = Convert.ToInt32(KSPDoGetIniString(DefSection, "PORTNO", G_SendPortNo.ToString, sINIFilePath))
+        Dim iPort As Integer
+        If Integer.TryParse(KSPDoGetIniString(DefSection, "PORTNO", G_SendPortNo.ToString, sINIFilePath), iPort) Then
+            G_SendPortNo = iPort
+        End If
     End Sub
 
     Public Sub DoSaveLANSet()
