@@ -59,7 +59,7 @@ Module Logging
     Private Loc_MyName As String = ""
     'ログINIの規定値
     Private sLogIni() As String = {"[LogFilesInfo]", "LogFiles = 5", "", _
-                                   "[LogIDName]", "Log1 = MainLog", "Log2 = ErrLog", "Log3 = CommLog", "Log4 = DebugLog", "Log5 = EventLog", "", _
+                                   "[LogIDName]", "Log1 = MainLog", "Log2 = ErrLog", "Log3 = CommLog", "Log4 = EventLog", "Log5 = DebugLog", "", _
                                    "[MainLog]", "FileName = MainLog", "LogUnit = M", "LogSize = 1", "LogGeneration =5", "NowGeneration =1", "", _
                                    "[DebugLog]", "FileName = DebugLog", "LogUnit = M", "LogSize = 1", "LogGeneration = 5", "NowGeneration =1", "", _
                                    "[ErrLog]", "FileName = ErrLog", "LogUnit = M", "LogSize = 1", "LogGeneration = 5", "NowGeneration =1", "", _
@@ -389,13 +389,15 @@ ErrorTrap:
         Dim FileNumber As Integer
         Dim DelResult As Integer
         Dim L_LogFilePath As String
+        Dim lng_filelen As Long = 0
 
         L_LogFilePath = My.Application.Info.DirectoryPath & "\" & Loc_MyName & "_" & AdmLogs(LogID).FileName & "-" & AdmLogs(LogID).NowGeneration & ".log"
 
         On Error GoTo ErrorTrap
 
         '目的ファイルがない場合は以下をスルーさせる。ログファイルの世代交代
-        If FileLen(L_LogFilePath) > AdmLogs(LogID).Filesize Then
+        lng_filelen = FileLen(L_LogFilePath)
+        If lng_filelen > AdmLogs(LogID).Filesize Then
             '世代交代
             AdmLogs(LogID).NowGeneration = AdmLogs(LogID).NowGeneration + 1
             ' Generations wrap. With LogGeneration 5, generation 5 rolls over to 1, so the same
@@ -478,6 +480,9 @@ ErrorTrap:
             KSPUnitToNum = 1048576
         ElseIf Unit = "G" Then
             KSPUnitToNum = 1072693248
+        Else
+            'ありえない単位なら、Kを設定
+            KSPUnitToNum = 1024
         End If
 
     End Function
@@ -513,7 +518,7 @@ ErrorTrap:
         ' Uses table 4 only, and returns "" when that table has no file name.
         If AdmLogs(index).FileName = "" Then Return L_LogFilePath
 
-        L_LogFilePath = My.Application.Info.DirectoryPath & "\" & AdmLogs(index).FileName & "-" & AdmLogs(index).NowGeneration & ".log"
+        L_LogFilePath = My.Application.Info.DirectoryPath & "\" & Loc_MyName & "_" & AdmLogs(index).FileName & "-" & AdmLogs(index).NowGeneration & ".log"
 
         DoGetEventLogFName = L_LogFilePath
 
