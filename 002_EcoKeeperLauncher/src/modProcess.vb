@@ -103,7 +103,7 @@ Module ModProcess
         p.FileName = sProcName
         ' The quotes pass sArg as one argument even when it contains spaces.
         p.Arguments = """" + sArg + """"
-        System.Diagnostics.Process.Start(p)
+        System.Diagnostics.Process.Start(p).Dispose()
     End Sub
 
     Public Sub DoExecProc5MULTI(ByVal sProcName As String, ByVal sArg As String)
@@ -116,7 +116,7 @@ Module ModProcess
             ' sArg is passed as given, so it may hold several arguments.
             p.Arguments = sArg
 
-            System.Diagnostics.Process.Start(p)
+            System.Diagnostics.Process.Start(p).Dispose()
         Catch ex As Exception
             Dim strEx As String = ex.Message
         End Try
@@ -136,11 +136,12 @@ Module ModProcess
             p.RedirectStandardOutput = True
             p.Arguments = sArg
 
-            Dim proc As System.Diagnostics.Process = System.Diagnostics.Process.Start(p)
+            Using proc As System.Diagnostics.Process = System.Diagnostics.Process.Start(p)
 
-            ' ReadToEnd waits until the program closes its output. Standard error is not
-            ' redirected.
-            strRet = proc.StandardOutput.ReadToEnd()
+                ' ReadToEnd waits until the program closes its output. Standard error is not
+                ' redirected.
+                strRet = proc.StandardOutput.ReadToEnd()
+            End Using
             '改行コードを統一しておく
             '.NET Frameworkでは"\r\n"
             'WindowsAPIでは"\r\r\n"になることがある
@@ -160,6 +161,7 @@ Module ModProcess
         myProcess.StartInfo.Arguments = """" + sArg + """"
         ' The Start result is not checked.
         Dim isSuccess As Boolean = myProcess.Start()
+        myProcess.Dispose()
     End Sub
 
     Public Sub DoStopProcess(ByVal sProcName As String)
