@@ -688,7 +688,7 @@ Module ModEcoKeeperFile
         Try
             ' Passing False to the StreamWriter overwrites the file rather than appending to it,
             ' so the file always mirrors the arrays in memory.
-            Dim objFile As StreamWriter = New StreamWriter(sFileName, False, System.Text.Encoding.GetEncoding(G_EncodingFile))
+            Using objFile As StreamWriter = New StreamWriter(sFileName, False, System.Text.Encoding.GetEncoding(G_EncodingFile))
             For IntI = 0 To GC_MAX_HOUR1Day
 
                 If IntI = 0 Then
@@ -720,6 +720,7 @@ Module ModEcoKeeperFile
                 End If
             Next IntI
             objFile.Close()
+            End Using
 
         Catch ex As Exception
         End Try
@@ -750,12 +751,13 @@ Module ModEcoKeeperFile
         Call KSPDoMakeCascadeDir2MakeFile(sFileName)
 
         Try
-            Dim objFile As StreamWriter = New StreamWriter(sFileName, False, System.Text.Encoding.GetEncoding("shift_jis"))
+            Using objFile As StreamWriter = New StreamWriter(sFileName, False, System.Text.Encoding.GetEncoding("shift_jis"))
 
             For IntI = 0 To GC_MAX_HOUR1Day
                 objFile.WriteLine(G_HourData(IntI))
             Next IntI
             objFile.Close()
+            End Using
 
         Catch ex As Exception
         End Try
@@ -767,7 +769,6 @@ Module ModEcoKeeperFile
     ''' 2. For the controller type it is ignored.
     ''' </summary>
     Public Sub DoRead1FileCommon(intType As Integer, sFileName As String, intPowerMeterNo As Integer)
-        Dim objR As StreamReader
         Dim strInputLine As String
         Dim strHM As String
         Dim strYYYYMMDD As String
@@ -788,7 +789,7 @@ Module ModEcoKeeperFile
         Try
             ' This reads with the system's ANSI code page, while the writer uses G_EncodingFile.
             ' Text outside ASCII round-trips only when that code page is Shift_JIS.
-            objR = New StreamReader(sFileName, System.Text.Encoding.Default)
+            Using objR As StreamReader = New StreamReader(sFileName, System.Text.Encoding.Default)
             While objR.Peek() >= 0
                 strInputLine = objR.ReadLine()
 
@@ -843,6 +844,7 @@ Module ModEcoKeeperFile
                 End If
             End While
             objR.Close()
+            End Using
 
         Catch ex As Exception
             If intType = C_FILETYPE_ECOKEEPER Then

@@ -321,7 +321,6 @@ Module ModFTPUpload
     ''' -1 if opening or writing throws.
     ''' </summary>
     Private Function DoMakeScriptFile(ByVal sFullPath As String) As Integer
-        Dim Writer As StreamWriter
         Dim b_Append As Boolean = False
 
         Dim sEncode As String
@@ -331,7 +330,7 @@ Module ModFTPUpload
         nRet = 0
 
         Try
-            Writer = New StreamWriter(sFullPath, b_Append, System.Text.Encoding.GetEncoding(sEncode))
+            Using Writer As StreamWriter = New StreamWriter(sFullPath, b_Append, System.Text.Encoding.GetEncoding(sEncode))
             ' A nonzero G_FTP_SSL switches to FTPS with explicit TLS.
             If (G_FTP_SSL = 0) Then
                 Writer.WriteLine("open ftp://%2%:%3%@%1%")
@@ -364,6 +363,7 @@ Module ModFTPUpload
             Writer.WriteLine("exit")
 
             Writer.Close()
+            End Using
         Catch ex As Exception
             nRet = -1   ''ファイルエラー
         End Try

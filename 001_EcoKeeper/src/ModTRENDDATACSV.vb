@@ -63,9 +63,10 @@ Module ModTRENDDATACSV
         bAdd = True
         Try
             ' Opens in append mode. Any write error is ignored and the line is dropped.
-            Dim sw As New StreamWriter(sFileName, bAdd, System.Text.Encoding.GetEncoding(G_enc_sjis))
+            Using sw As New StreamWriter(sFileName, bAdd, System.Text.Encoding.GetEncoding(G_enc_sjis))
             sw.WriteLine(s1Line)
             sw.Close()
+            End Using
         Catch ex As Exception
 
         End Try
