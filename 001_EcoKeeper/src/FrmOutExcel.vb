@@ -210,11 +210,11 @@ Public Class FrmOutExcel
         txtEcoPowerMeterNo.Text = txtEcoPowerMeterNo.Text.Trim()
 
         '1.入力画面[1]の取込み
-        Loc_YYYY = CInt(Val(txtYYYY.Text.Trim()))
+        Loc_YYYY = CInt(Math.Min(Val(txtYYYY.Text.Trim()), Integer.MaxValue))
         '2.入力画面[2]の取込み
-        Loc_MM = CInt(Val(txtMM.Text.Trim()))
+        Loc_MM = CInt(Math.Min(Val(txtMM.Text.Trim()), Integer.MaxValue))
         '3.入力画面[3]の取込み
-        Loc_EcoPowerMeterNo = CInt(Val(txtEcoPowerMeterNo.Text.Trim()))
+        Loc_EcoPowerMeterNo = CInt(Math.Min(Val(txtEcoPowerMeterNo.Text.Trim()), Integer.MaxValue))
         '4.入力画面[4]の取込み
         If RadioButton1.Checked = True Then
             ' 0 means average (RadioButton1), 1 means Max.
@@ -239,7 +239,7 @@ Public Class FrmOutExcel
             Return (iWork)
         End If
 
-        If Loc_YYYY < C_MAXLINE_LISTBOX Then
+        If Loc_YYYY < C_MAXLINE_LISTBOX Or Loc_YYYY > 9999 Then
             DoErrMsg1()
             txtYYYY.Focus()
             Return (-1)
