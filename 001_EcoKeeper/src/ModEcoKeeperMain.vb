@@ -911,63 +911,61 @@ Module ModEcoKeeperMain
         G_bBarColorSen(7) = System.Drawing.Color.FromArgb(224, 255, 255)    'グラフ用スぺクトラムカラー　2016.02.17
         G_bBarColorSen(8) = System.Drawing.Color.FromArgb(224, 255, 255)    'グラフ用スぺクトラムカラー　2016.02.17
         'Subエリアの背景色 シアン
-        B = Val(DoGetIniString("Color", "BackColor_R", Format(G_bBackColor.R, "0"), G_MyIniPath))
+        R = Val(DoGetIniString("Color", "BackColor_R", Format(G_bBackColor.R, "0"), G_MyIniPath))
         g = Val(DoGetIniString("Color", "BackColor_G", Format(G_bBackColor.G, "0"), G_MyIniPath))
-        R = Val(DoGetIniString("Color", "BackColor_B", Format(G_bBackColor.B, "0"), G_MyIniPath))
-        ' B holds the value of the _R key and R holds the _B key. Because FromArgb(B, g, R) takes
-        ' red, green, blue in that order, each key still lands on the component its name says. A
-        ' value outside 0-255 makes FromArgb throw ArgumentException.
-        G_bBackColor = System.Drawing.Color.FromArgb(B, g, R)
+        B = Val(DoGetIniString("Color", "BackColor_B", Format(G_bBackColor.B, "0"), G_MyIniPath))
+        ' A value outside 0-255 makes FromArgb throw ArgumentException.
+        G_bBackColor = System.Drawing.Color.FromArgb(R, g, B)
 
         'グラフの背景色
-        B = Val(DoGetIniString("Color", "GlaphBackColor_R", Format(G_bGlaphBackColor.R, "0"), G_MyIniPath))
+        R = Val(DoGetIniString("Color", "GlaphBackColor_R", Format(G_bGlaphBackColor.R, "0"), G_MyIniPath))
         g = Val(DoGetIniString("Color", "GlaphBackColor_G", Format(G_bGlaphBackColor.G, "0"), G_MyIniPath))
-        R = Val(DoGetIniString("Color", "GlaphBackColor_B", Format(G_bGlaphBackColor.B, "0"), G_MyIniPath))
-        G_bGlaphBackColor = System.Drawing.Color.FromArgb(B, g, R)
+        B = Val(DoGetIniString("Color", "GlaphBackColor_B", Format(G_bGlaphBackColor.B, "0"), G_MyIniPath))
+        G_bGlaphBackColor = System.Drawing.Color.FromArgb(R, g, B)
 
         '実測棒グラフの背景色 オレンジ
-        B = Val(DoGetIniString("Color", "BarColor_R", Format(G_bBarColor1.R, "0"), G_MyIniPath))
+        R = Val(DoGetIniString("Color", "BarColor_R", Format(G_bBarColor1.R, "0"), G_MyIniPath))
         g = Val(DoGetIniString("Color", "BarColor_G", Format(G_bBarColor1.G, "0"), G_MyIniPath))
-        R = Val(DoGetIniString("Color", "BarColor_B", Format(G_bBarColor1.B, "0"), G_MyIniPath))
-        G_bBarColor1 = System.Drawing.Color.FromArgb(B, g, R)
+        B = Val(DoGetIniString("Color", "BarColor_B", Format(G_bBarColor1.B, "0"), G_MyIniPath))
+        G_bBarColor1 = System.Drawing.Color.FromArgb(R, g, B)
 
         '予測棒グラフの背景色
-        B = Val(DoGetIniString("Color", "BarColor2_R", Format(G_bBarColor2.R, "0"), G_MyIniPath))
+        R = Val(DoGetIniString("Color", "BarColor2_R", Format(G_bBarColor2.R, "0"), G_MyIniPath))
         g = Val(DoGetIniString("Color", "BarColor2_G", Format(G_bBarColor2.G, "0"), G_MyIniPath))
-        R = Val(DoGetIniString("Color", "BarColor2_B", Format(G_bBarColor2.B, "0"), G_MyIniPath))
-        G_bBarColor2 = System.Drawing.Color.FromArgb(B, g, R)
+        B = Val(DoGetIniString("Color", "BarColor2_B", Format(G_bBarColor2.B, "0"), G_MyIniPath))
+        G_bBarColor2 = System.Drawing.Color.FromArgb(R, g, B)
 
         '基準棒グラフの背景色
-        B = Val(DoGetIniString("Color", "KijunBarColor_R", Format(G_bKijunBarColor.R, "0"), G_MyIniPath))
+        R = Val(DoGetIniString("Color", "KijunBarColor_R", Format(G_bKijunBarColor.R, "0"), G_MyIniPath))
         g = Val(DoGetIniString("Color", "KijunBarColor_G", Format(G_bKijunBarColor.G, "0"), G_MyIniPath))
-        R = Val(DoGetIniString("Color", "KijunBarColor_B", Format(G_bKijunBarColor.B, "0"), G_MyIniPath))
-        G_bKijunBarColor = System.Drawing.Color.FromArgb(B, g, R)
+        B = Val(DoGetIniString("Color", "KijunBarColor_B", Format(G_bKijunBarColor.B, "0"), G_MyIniPath))
+        G_bKijunBarColor = System.Drawing.Color.FromArgb(R, g, B)
 
         'グラフの文字色
-        B = Val(DoGetIniString("Color", "StringColor_R", Format(G_bStringColor.R, "0"), G_MyIniPath))
+        R = Val(DoGetIniString("Color", "StringColor_R", Format(G_bStringColor.R, "0"), G_MyIniPath))
         g = Val(DoGetIniString("Color", "StringColor_G", Format(G_bStringColor.G, "0"), G_MyIniPath))
-        R = Val(DoGetIniString("Color", "StringColor_B", Format(G_bStringColor.B, "0"), G_MyIniPath))
-        G_bStringColor = System.Drawing.Color.FromArgb(B, g, R)
+        B = Val(DoGetIniString("Color", "StringColor_B", Format(G_bStringColor.B, "0"), G_MyIniPath))
+        G_bStringColor = System.Drawing.Color.FromArgb(R, g, B)
 
         'グラフの枠の色
-        B = Val(DoGetIniString("Color", "GridColor_R", Format(G_bGridColor.R, "0"), G_MyIniPath))
+        R = Val(DoGetIniString("Color", "GridColor_R", Format(G_bGridColor.R, "0"), G_MyIniPath))
         g = Val(DoGetIniString("Color", "GridColor_G", Format(G_bGridColor.G, "0"), G_MyIniPath))
-        R = Val(DoGetIniString("Color", "GridColor_B", Format(G_bGridColor.B, "0"), G_MyIniPath))
-        G_bGridColor = System.Drawing.Color.FromArgb(B, g, R)
+        B = Val(DoGetIniString("Color", "GridColor_B", Format(G_bGridColor.B, "0"), G_MyIniPath))
+        G_bGridColor = System.Drawing.Color.FromArgb(R, g, B)
         '棒グラフの枠の色
-        B = Val(DoGetIniString("Color", "BarWakuColor_R", Format(G_bBarWakuColor.R, "0"), G_MyIniPath))
+        R = Val(DoGetIniString("Color", "BarWakuColor_R", Format(G_bBarWakuColor.R, "0"), G_MyIniPath))
         g = Val(DoGetIniString("Color", "BarWakuColor_G", Format(G_bBarWakuColor.G, "0"), G_MyIniPath))
-        R = Val(DoGetIniString("Color", "BarWakuColor_B", Format(G_bBarWakuColor.B, "0"), G_MyIniPath))
-        G_bBarWakuColor = System.Drawing.Color.FromArgb(B, g, R)
+        B = Val(DoGetIniString("Color", "BarWakuColor_B", Format(G_bBarWakuColor.B, "0"), G_MyIniPath))
+        G_bBarWakuColor = System.Drawing.Color.FromArgb(R, g, B)
 
         '８センサー色設定　2017.02.16
         For i = 1 To 8
-            B = Val(DoGetIniString("Color", "BarColorSen" & i.ToString("0") & "_R", Format(G_bBarColorSen(i).R, "0"), G_MyIniPath))
+            R = Val(DoGetIniString("Color", "BarColorSen" & i.ToString("0") & "_R", Format(G_bBarColorSen(i).R, "0"), G_MyIniPath))
             g = Val(DoGetIniString("Color", "BarColorSen" & i.ToString("0") & "_G", Format(G_bBarColorSen(i).G, "0"), G_MyIniPath))
-            R = Val(DoGetIniString("Color", "BarColorSen" & i.ToString("0") & "_B", Format(G_bBarColorSen(i).B, "0"), G_MyIniPath))
+            B = Val(DoGetIniString("Color", "BarColorSen" & i.ToString("0") & "_B", Format(G_bBarColorSen(i).B, "0"), G_MyIniPath))
             ' Keys are BarColorSen1_R through BarColorSen8_B. Slot 0 of G_bBarColorSen is never
             ' set here.
-            G_bBarColorSen(i) = System.Drawing.Color.FromArgb(B, g, R)
+            G_bBarColorSen(i) = System.Drawing.Color.FromArgb(R, g, B)
         Next
     End Sub
 
@@ -977,25 +975,24 @@ Module ModEcoKeeperMain
         G_DemAlm2 = Val(DoGetIniString("DemAlm", "DemAlm2", G_DemAlm2.ToString, G_MyIniPath))
         G_DemAlm3 = Val(DoGetIniString("DemAlm", "DemAlm3", G_DemAlm3.ToString, G_MyIniPath))
 
-        ' Same key order as DoInitColSetting: B takes _R and R takes _B, so FromArgb still gets
-        ' red, green, blue. The current colours act as the defaults.
+        ' As in DoInitColSetting, the current colours act as the defaults.
         Dim R As Integer
         Dim g As Integer
         Dim B As Integer
-        B = Val(DoGetIniString("DemAlm", "DemAlm1Color_R", Format(G_DemAlmColor1.R, "0"), G_MyIniPath))
+        R = Val(DoGetIniString("DemAlm", "DemAlm1Color_R", Format(G_DemAlmColor1.R, "0"), G_MyIniPath))
         g = Val(DoGetIniString("DemAlm", "DemAlm1Color_G", Format(G_DemAlmColor1.G, "0"), G_MyIniPath))
-        R = Val(DoGetIniString("DemAlm", "DemAlm1Color_B", Format(G_DemAlmColor1.B, "0"), G_MyIniPath))
-        G_DemAlmColor1 = System.Drawing.Color.FromArgb(B, g, R)
+        B = Val(DoGetIniString("DemAlm", "DemAlm1Color_B", Format(G_DemAlmColor1.B, "0"), G_MyIniPath))
+        G_DemAlmColor1 = System.Drawing.Color.FromArgb(R, g, B)
 
-        B = Val(DoGetIniString("DemAlm", "DemAlm2Color_R", Format(G_DemAlmColor2.R, "0"), G_MyIniPath))
+        R = Val(DoGetIniString("DemAlm", "DemAlm2Color_R", Format(G_DemAlmColor2.R, "0"), G_MyIniPath))
         g = Val(DoGetIniString("DemAlm", "DemAlm2Color_G", Format(G_DemAlmColor2.G, "0"), G_MyIniPath))
-        R = Val(DoGetIniString("DemAlm", "DemAlm2Color_B", Format(G_DemAlmColor2.B, "0"), G_MyIniPath))
-        G_DemAlmColor2 = System.Drawing.Color.FromArgb(B, g, R)
+        B = Val(DoGetIniString("DemAlm", "DemAlm2Color_B", Format(G_DemAlmColor2.B, "0"), G_MyIniPath))
+        G_DemAlmColor2 = System.Drawing.Color.FromArgb(R, g, B)
 
-        B = Val(DoGetIniString("DemAlm", "DemAlm3Color_R", Format(G_DemAlmColor3.R, "0"), G_MyIniPath))
+        R = Val(DoGetIniString("DemAlm", "DemAlm3Color_R", Format(G_DemAlmColor3.R, "0"), G_MyIniPath))
         g = Val(DoGetIniString("DemAlm", "DemAlm3Color_G", Format(G_DemAlmColor3.G, "0"), G_MyIniPath))
-        R = Val(DoGetIniString("DemAlm", "DemAlm3Color_B", Format(G_DemAlmColor3.B, "0"), G_MyIniPath))
-        G_DemAlmColor3 = System.Drawing.Color.FromArgb(B, g, R)
+        B = Val(DoGetIniString("DemAlm", "DemAlm3Color_B", Format(G_DemAlmColor3.B, "0"), G_MyIniPath))
+        G_DemAlmColor3 = System.Drawing.Color.FromArgb(R, g, B)
 
     End Sub
 
