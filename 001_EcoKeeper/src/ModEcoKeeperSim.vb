@@ -102,9 +102,9 @@ Module ModEcoKeeperSim
         Dim intFlag As Integer
         Dim Loc_SimulTmp As String
         '==========================
-        Const CLoc_GOUKI_POWERMETER As Integer = 0
-        Const CLoc_GOUKI_POWERMETER2 As Integer = 1
-        Const CLoc_GOUKI_POWERMETER3 As Integer = 2
+        Const CLoc_GOUKI_ECOKEEPER As Integer = 0
+        Const CLoc_GOUKI_POWERMETER1 As Integer = 1
+        Const CLoc_GOUKI_POWERMETER2 As Integer = 2
 
         intFlag = -1
 
@@ -112,26 +112,26 @@ Module ModEcoKeeperSim
         i = intCH
         If Trim(G_GOUKINumber(i)) <> "" Then
             If intGOUKINo = Val(G_GOUKINumber(i)) Then
-                intFlag = CLoc_GOUKI_POWERMETER
+                intFlag = CLoc_GOUKI_ECOKEEPER
             End If
         End If
         If Trim(G_GOUKINumberPM1(i)) <> "" Then
             If intGOUKINo = Val(G_GOUKINumberPM1(i)) Then
-                intFlag = CLoc_GOUKI_POWERMETER2
+                intFlag = CLoc_GOUKI_POWERMETER1
             End If
         End If
         If Trim(G_GOUKINumberPM2(i)) <> "" Then
             If intGOUKINo = Val(G_GOUKINumberPM2(i)) Then
-                intFlag = CLoc_GOUKI_POWERMETER3
+                intFlag = CLoc_GOUKI_POWERMETER2
             End If
         End If
         If intFlag < 0 Then Exit Sub
         Loc_SimulTmp = DoRetSimulWords(intFlag, intGOUKINo)
         ' The main meter gets the "#ECOKEEPER##" header. Both sub meters share "#ECOPWMETER#".
         Select Case intFlag
-            Case CLoc_GOUKI_POWERMETER
+            Case CLoc_GOUKI_ECOKEEPER
                 EcoKeeperPrj_PutData("#ECOKEEPER##" + Loc_SimulTmp)
-            Case CLoc_GOUKI_POWERMETER2, CLoc_GOUKI_POWERMETER3
+            Case CLoc_GOUKI_POWERMETER1, CLoc_GOUKI_POWERMETER2
                 EcoKeeperPrj_PutData("#ECOPWMETER#" + Loc_SimulTmp)
         End Select
     End Sub
@@ -148,9 +148,9 @@ Module ModEcoKeeperSim
         Dim i As Integer
         Dim Loc_Base50 As Integer
         Dim Loc_BaseCH2 As Integer
-        Const CLoc_GOUKI_POWERMETER As Integer = 0
-        Const CLoc_GOUKI_POWERMETER2 As Integer = 1
-        Const CLoc_GOUKI_POWERMETER3 As Integer = 2
+        Const CLoc_GOUKI_ECOKEEPER As Integer = 0
+        Const CLoc_GOUKI_POWERMETER1 As Integer = 1
+        Const CLoc_GOUKI_POWERMETER2 As Integer = 2
         '===============================================================
         Dim sBOOT As String = ""
         Dim sCH02 As String = ""
@@ -165,7 +165,7 @@ Module ModEcoKeeperSim
         sGOUKINO = Format(intGOUKINo, "00")
         '===
         Select Case intFlag
-            Case CLoc_GOUKI_POWERMETER
+            Case CLoc_GOUKI_ECOKEEPER
                 sBOOT = sGOUKINO & "FA004000000001010000"
                 Loc_Base50 = 200
                 Loc_BaseCH2 = 300
@@ -235,17 +235,17 @@ Module ModEcoKeeperSim
                 sRET1 = sBOOT
 
 
-            Case CLoc_GOUKI_POWERMETER2, CLoc_GOUKI_POWERMETER3
+            Case CLoc_GOUKI_POWERMETER1, CLoc_GOUKI_POWERMETER2
                 ' A non-zero G_EcoPowerMeterDataNumFlag appends a third request to each unit's
-                ' string. PM3 uses its own fixed strings instead of PM2's.
+                ' string. Power meter 2 uses its own fixed strings instead of power meter 1's.
                 If G_EcoPowerMeterDataNumFlag <> 0 Then
-                    If intFlag = CLoc_GOUKI_POWERMETER2 Then
+                    If intFlag = CLoc_GOUKI_POWERMETER1 Then
                         sCH02 = sGOUKINO & "$RD00010000000099" & sGOUKINO & "$RD0002000099" & sGOUKINO & "$RD020000000300000099"
                     Else
                         sCH02 = sGOUKINO & "$RD00210000000099" & sGOUKINO & "$RD0022000099" & sGOUKINO & "$RD220000002300000099"
                     End If
                 Else
-                    If intFlag = CLoc_GOUKI_POWERMETER2 Then
+                    If intFlag = CLoc_GOUKI_POWERMETER1 Then
                         sCH02 = sGOUKINO & "$RD00010000000099" & sGOUKINO & "$RD0002000099"
                     Else
                         sCH02 = sGOUKINO & "$RD00210000000099" & sGOUKINO & "$RD0022000099"
