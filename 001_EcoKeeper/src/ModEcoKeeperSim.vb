@@ -146,7 +146,7 @@ Module ModEcoKeeperSim
         Dim sTIME As String
         Dim sGOUKINO As String
         Dim i As Integer
-        Dim Loc_Base50 As Integer
+        Dim Loc_BaseCH1 As Integer
         Dim Loc_BaseCH2 As Integer
         Const CLoc_GOUKI_ECOKEEPER As Integer = 0
         Const CLoc_GOUKI_POWERMETER1 As Integer = 1
@@ -167,7 +167,7 @@ Module ModEcoKeeperSim
         Select Case intFlag
             Case CLoc_GOUKI_ECOKEEPER
                 sBOOT = sGOUKINO & "FA004000000001010000"
-                Loc_Base50 = 200
+                Loc_BaseCH1 = 200
                 Loc_BaseCH2 = 300
                 ' Appends 42 four-character words for registers 800 to 841. With the 22-character
                 ' prefix and the trailing "00", the frame is 22 + 168 + 2 = 192 characters.
@@ -188,11 +188,11 @@ Module ModEcoKeeperSim
                             ' Only words 805 to 807 and 835 to 837 change with the clock. For
                             ' example, if the first three characters of sTIME give 12, this word
                             ' is 200 + 10 + 12 = 222, sent as "0222".
-                            sBOOT = sBOOT & DoRetOmronData4(Loc_Base50 + 10 + Val(Mid(sTIME, 1, 3)))
+                            sBOOT = sBOOT & DoRetOmronData4(Loc_BaseCH1 + 10 + Val(Mid(sTIME, 1, 3)))
                         Case 806
-                            sBOOT = sBOOT & DoRetOmronData4(Loc_Base50 + 20 + Val(Mid(sTIME, 1, 3)))
+                            sBOOT = sBOOT & DoRetOmronData4(Loc_BaseCH1 + 20 + Val(Mid(sTIME, 1, 3)))
                         Case 807
-                            sBOOT = sBOOT & DoRetOmronData4(Loc_Base50 + 30 + Val(Mid(sTIME, 1, 3)))
+                            sBOOT = sBOOT & DoRetOmronData4(Loc_BaseCH1 + 30 + Val(Mid(sTIME, 1, 3)))
                         Case 808
                             sBOOT = sBOOT & "0000"
                         Case 809
