@@ -382,8 +382,7 @@ Module ModEcoKeeperSim
 
         Dim radians As Double = Math.PI * degrees / 180
 
-        Dim sine As Double = Math.Sin(radians)
-        DoRetSin = sine
+        DoRetSin = Math.Sin(radians)
 
     End Function
 
@@ -394,10 +393,7 @@ Module ModEcoKeeperSim
 
         Dim radians As Double = Math.PI * degrees / 180
 
-        Dim cosine As Double = Math.Cos(radians)
-
-
-        DoRetCos = cosine
+        DoRetCos = Math.Cos(radians)
 
     End Function
 
