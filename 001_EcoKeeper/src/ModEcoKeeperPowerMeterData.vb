@@ -474,20 +474,20 @@ Module ModEcoKeeperPowerMeterData
         Dim iLen As Integer
         Dim iTestStr As String
 
-        Dim SaveDataSetting As Integer
-        Dim IsThreeLengthFlag As Integer
+        Dim iBlock2Len As Integer
+        Dim iBlock2Start As Integer
 
-        Dim Dummy As Integer
+        Dim iBlock3Cnt As Integer
 
         ret_kw1 = 0.0
         ret_kwh1 = 0.0
 
-        Dummy = 0
+        iBlock3Cnt = 0
 
         iNonDataNumStart = 0
 
-        IsThreeLengthFlag = 47
-        SaveDataSetting = 15
+        iBlock2Start = 47
+        iBlock2Len = 15
 
         If ModEcoKeeperMain.G_EcoPowerMeterDataNumFlag <> 0 Then
             iNonDataNumStart = 23
@@ -495,7 +495,7 @@ Module ModEcoKeeperPowerMeterData
             iNonDataNumStart = 0
         End If
 
-        If sQueueData.Length < (IsThreeLengthFlag + SaveDataSetting + iNonDataNumStart) Then
+        If sQueueData.Length < (iBlock2Start + iBlock2Len + iNonDataNumStart) Then
             Return ""
         End If
 
@@ -503,14 +503,14 @@ Module ModEcoKeeperPowerMeterData
         ' offset 62 when the flag is set. A frame whose blocks come from different reads is
         ' rejected rather than mixed.
         iBufCnt = Convert.ToInt32(Val(sQueueData.Substring(0, 2)))
-        iRcvCnt = Convert.ToInt32(Val(sQueueData.Substring(IsThreeLengthFlag, 2)))
+        iRcvCnt = Convert.ToInt32(Val(sQueueData.Substring(iBlock2Start, 2)))
         If iBufCnt <> iRcvCnt Then
             Return ""
         End If
 
         If ModEcoKeeperMain.G_EcoPowerMeterDataNumFlag <> 0 Then
-            Dummy = Convert.ToInt32(Val(sQueueData.Substring(IsThreeLengthFlag + SaveDataSetting, 2)))
-            If iBufCnt <> Dummy Then
+            iBlock3Cnt = Convert.ToInt32(Val(sQueueData.Substring(iBlock2Start + iBlock2Len, 2)))
+            If iBufCnt <> iBlock3Cnt Then
                 Return ""
             End If
         End If
@@ -601,7 +601,7 @@ Module ModEcoKeeperPowerMeterData
 
         ' Second block: 47 + 6 - 1 puts the four bytes at offsets 52, 54, 56 and 58. That is the
         ' sixth character of the block, counted from 1.
-        iPos = IsThreeLengthFlag + 6 - 1
+        iPos = iBlock2Start + 6 - 1
 
         G_intPanaCnt = G_intPanaCnt + 1
         G_dblPanaVal(G_intPanaCnt) = Val("&H" & sQueueData.Substring(iPos, 2))
@@ -629,7 +629,7 @@ Module ModEcoKeeperPowerMeterData
         If ModEcoKeeperMain.G_EcoPowerMeterDataNumFlag <> 0 Then
             ' Third block, only when the flag is set. Eight bytes at offsets 67 to 81 give two
             ' 32-bit values, both scaled by 0.1, so G_dblPanaVal(1) to (22) are written.
-            iPos = IsThreeLengthFlag + SaveDataSetting + 6 - 1
+            iPos = iBlock2Start + iBlock2Len + 6 - 1
             If G_Debug1 > 0 Then
                 iLen = sQueueData.Length - iPos
                 iTestStr = sQueueData.Substring(iPos, iLen)
@@ -733,20 +733,20 @@ Module ModEcoKeeperPowerMeterData
         Dim iLen As Integer
         Dim iTestStr As String
 
-        Dim SaveDataSetting As Integer
-        Dim IsThreeLengthFlag As Integer
+        Dim iBlock2Len As Integer
+        Dim iBlock2Start As Integer
 
-        Dim Dummy As Integer
+        Dim iBlock3Cnt As Integer
 
         ret_kw1 = 0.0
         ret_kwh1 = 0.0
 
-        Dummy = 0
+        iBlock3Cnt = 0
 
         iNonDataNumStart = 0
 
-        IsThreeLengthFlag = 19
-        SaveDataSetting = 15
+        iBlock2Start = 19
+        iBlock2Len = 15
 
         If ModEcoKeeperMain.G_EcoPowerMeterDataNumFlag <> 0 Then
             iNonDataNumStart = 23
@@ -754,19 +754,19 @@ Module ModEcoKeeperPowerMeterData
             iNonDataNumStart = 0
         End If
 
-        If sQueueData.Length < (IsThreeLengthFlag + SaveDataSetting + iNonDataNumStart) Then
+        If sQueueData.Length < (iBlock2Start + iBlock2Len + iNonDataNumStart) Then
             Return ""
         End If
 
         iBufCnt = Convert.ToInt32(Val(sQueueData.Substring(0, 2)))
-        iRcvCnt = Convert.ToInt32(Val(sQueueData.Substring(IsThreeLengthFlag, 2)))
+        iRcvCnt = Convert.ToInt32(Val(sQueueData.Substring(iBlock2Start, 2)))
         If iBufCnt <> iRcvCnt Then
             Return ""
         End If
 
         If ModEcoKeeperMain.G_EcoPowerMeterDataNumFlag <> 0 Then
-            Dummy = Convert.ToInt32(Val(sQueueData.Substring(IsThreeLengthFlag + SaveDataSetting, 2)))
-            If iBufCnt <> Dummy Then
+            iBlock3Cnt = Convert.ToInt32(Val(sQueueData.Substring(iBlock2Start + iBlock2Len, 2)))
+            If iBufCnt <> iBlock3Cnt Then
                 Return ""
             End If
         End If
@@ -798,7 +798,7 @@ Module ModEcoKeeperPowerMeterData
 
         ret_kw = ret_kw * 0.01
 
-        iPos = IsThreeLengthFlag + 6 - 1
+        iPos = iBlock2Start + 6 - 1
 
         G_intPanaCnt = G_intPanaCnt + 1
         G_dblPanaVal(G_intPanaCnt) = Val("&H" & sQueueData.Substring(iPos, 2))
@@ -826,7 +826,7 @@ Module ModEcoKeeperPowerMeterData
         If ModEcoKeeperMain.G_EcoPowerMeterDataNumFlag <> 0 Then
             ' With the flag, eight bytes at offsets 39 to 53 form two 32-bit values, each scaled
             ' by 0.1.
-            iPos = IsThreeLengthFlag + SaveDataSetting + 6 - 1
+            iPos = iBlock2Start + iBlock2Len + 6 - 1
             If G_Debug1 > 0 Then
                 iLen = sQueueData.Length - iPos
                 iTestStr = sQueueData.Substring(iPos, iLen)
