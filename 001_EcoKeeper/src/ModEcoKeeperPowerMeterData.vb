@@ -471,9 +471,6 @@ Module ModEcoKeeperPowerMeterData
 
         Dim iNonDataNumStart As Integer
 
-        Dim iLen As Integer
-        Dim iTestStr As String
-
         Dim iBlock2Len As Integer
         Dim iBlock2Start As Integer
 
@@ -630,10 +627,6 @@ Module ModEcoKeeperPowerMeterData
             ' Third block, only when the flag is set. Eight bytes at offsets 67 to 81 give two
             ' 32-bit values, both scaled by 0.1, so G_dblPanaVal(1) to (22) are written.
             iPos = iBlock2Start + iBlock2Len + 6 - 1
-            If G_Debug1 > 0 Then
-                iLen = sQueueData.Length - iPos
-                iTestStr = sQueueData.Substring(iPos, iLen)
-            End If
 
 
             G_intPanaCnt = G_intPanaCnt + 1
@@ -730,9 +723,6 @@ Module ModEcoKeeperPowerMeterData
 
         Dim iNonDataNumStart As Integer
 
-        Dim iLen As Integer
-        Dim iTestStr As String
-
         Dim iBlock2Len As Integer
         Dim iBlock2Start As Integer
 
@@ -827,10 +817,6 @@ Module ModEcoKeeperPowerMeterData
             ' With the flag, eight bytes at offsets 39 to 53 form two 32-bit values, each scaled
             ' by 0.1.
             iPos = iBlock2Start + iBlock2Len + 6 - 1
-            If G_Debug1 > 0 Then
-                iLen = sQueueData.Length - iPos
-                iTestStr = sQueueData.Substring(iPos, iLen)
-            End If
 
 
             G_intPanaCnt = G_intPanaCnt + 1
