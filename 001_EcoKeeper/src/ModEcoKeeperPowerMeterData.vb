@@ -201,7 +201,7 @@ Module ModEcoKeeperPowerMeterData
         Dim ret As Double
 
         Try
-            ret = CDbl(Val(T.DataValue(Type)))
+            ret = Val(T.DataValue(Type))
         Catch ex As Exception
             ret = 0.0
         End Try
@@ -261,7 +261,7 @@ Module ModEcoKeeperPowerMeterData
         Dim ret As Double
 
         Try
-            ret = CDbl(Val(T.DataValue(Type)))
+            ret = Val(T.DataValue(Type))
         Catch ex As Exception
             ret = 0.0
         End Try
