@@ -663,7 +663,6 @@ Partial Public Class FrmMain
     Private Sub DoInitTreeView()
 
 
-        Dim loc_WKieieeSTR As String
         Dim loc_WKieSTR As String
 
         Dim NodeCNT As Integer
@@ -671,7 +670,6 @@ Partial Public Class FrmMain
         Dim objTreeNode As TreeNode
 
 
-        loc_WKieieeSTR = ""
         loc_WKieSTR = ""
 
         TreeView1.BackColor = G_bBackColor
@@ -700,7 +698,7 @@ Partial Public Class FrmMain
 
                 ' The label is name:number (PM1,PM2); for example name "A", number 5 and 1, 2 give
                 ' "A:5 (1,2)".
-                loc_WKieSTR = loc_WKieieeSTR & G_ChName(NodeCNT) & ":" & G_GOUKINumber(NodeCNT) & " " & "(" & G_GOUKINumberPM1(NodeCNT) & "," & G_GOUKINumberPM2(NodeCNT) & ")"
+                loc_WKieSTR = G_ChName(NodeCNT) & ":" & G_GOUKINumber(NodeCNT) & " " & "(" & G_GOUKINumberPM1(NodeCNT) & "," & G_GOUKINumberPM2(NodeCNT) & ")"
 
                 objTreeNode.Nodes.Add(loc_WKieSTR)
 
