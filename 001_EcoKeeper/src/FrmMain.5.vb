@@ -663,14 +663,14 @@ Partial Public Class FrmMain
     Private Sub DoInitTreeView()
 
 
-        Dim loc_WKieSTR As String
+        Dim loc_ChLabel As String
 
         Dim NodeCNT As Integer
 
         Dim objTreeNode As TreeNode
 
 
-        loc_WKieSTR = ""
+        loc_ChLabel = ""
 
         TreeView1.BackColor = G_bBackColor
 
@@ -698,9 +698,9 @@ Partial Public Class FrmMain
 
                 ' The label is name:number (PM1,PM2); for example name "A", number 5 and 1, 2 give
                 ' "A:5 (1,2)".
-                loc_WKieSTR = G_ChName(NodeCNT) & ":" & G_GOUKINumber(NodeCNT) & " " & "(" & G_GOUKINumberPM1(NodeCNT) & "," & G_GOUKINumberPM2(NodeCNT) & ")"
+                loc_ChLabel = G_ChName(NodeCNT) & ":" & G_GOUKINumber(NodeCNT) & " " & "(" & G_GOUKINumberPM1(NodeCNT) & "," & G_GOUKINumberPM2(NodeCNT) & ")"
 
-                objTreeNode.Nodes.Add(loc_WKieSTR)
+                objTreeNode.Nodes.Add(loc_ChLabel)
 
 
             End If
@@ -712,7 +712,7 @@ Partial Public Class FrmMain
         ' After the loop G_SelectName holds the last channel label that was built, or "" if both
         ' channel names were blank, and G_SelectNo is 3 because the For counter ends one past its
         ' limit.
-        G_SelectName = loc_WKieSTR
+        G_SelectName = loc_ChLabel
         G_SelectNo = NodeCNT
 
         TreeView1.Refresh()
