@@ -99,13 +99,13 @@ Public Class FrmUDPSET
     '
     Private Sub cmbSENDUDPFLAG_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbSENDUDPFLAG.SelectedIndexChanged
         '
-        Dim IOldidx As Integer
-        IOldidx = cmbSENDUDPFLAG.SelectedIndex
-        If IOldidx = Loc_SendUse Then
+        Dim INewidx As Integer
+        INewidx = cmbSENDUDPFLAG.SelectedIndex
+        If INewidx = Loc_SendUse Then
             Exit Sub
         End If
         '
-        Loc_SendUse = IOldidx
+        Loc_SendUse = INewidx
         DoEnableDisable()
         '
     End Sub
