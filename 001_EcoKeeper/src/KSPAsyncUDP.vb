@@ -116,11 +116,11 @@ Module KSPAsyncUDP
     Public Sub KSPUDP_SendAsync(ByVal sSendData As String)
 
         Dim ipStr As String
-        Dim sBytes As Integer
+        Dim iPort As Integer
 
         '送信先の設定
         ipStr = KSD_UDPSendIP
-        sBytes = KSD_UDPSendPort
+        iPort = KSD_UDPSendPort
 
         '送信するメッセージ
         Dim msg As String = sSendData
@@ -130,7 +130,7 @@ Module KSPAsyncUDP
             udpClientSend = New UdpClient()
         End If
         '非同期メソッドでデータ送信
-        udpClientSend.BeginSend(sendBytes, sendBytes.Length, ipStr, sBytes, AddressOf KSPUDP_SendCallback, udpClientSend)
+        udpClientSend.BeginSend(sendBytes, sendBytes.Length, ipStr, iPort, AddressOf KSPUDP_SendCallback, udpClientSend)
 
     End Sub
 
