@@ -1037,8 +1037,8 @@ Module ModEcoKeeperMain
         Dim strSection As String
         Dim strIniPath As String
 
-        Dim GRECNT As Integer
-        Dim GRECNT3 As Integer
+        Dim iFieldPos As Integer
+        Dim iSlotNo As Integer
 
         Dim Str As String
         Dim sField As String
@@ -1069,13 +1069,13 @@ Module ModEcoKeeperMain
         'テンポラのINIファイル第１行
         Str = DoGetIniString(strSection, "ATTACHMENTTEMPDEFAULT", Str, G_SystemIniPath)
         ' The fallback list is read back through KspGetField into the eight DEFAULT slots.
-        GRECNT = 1
-        GRECNT3 = 1
+        iFieldPos = 1
+        iSlotNo = 1
         Do
-            sField = KSPBAS1.KspGetField(GRECNT, Str)
-            G_TemperatureAttachmentDEFAULT(GRECNT3 - 1) = Val(sField)
-            GRECNT3 = GRECNT3 + 1
-        Loop Until GRECNT3 > 8
+            sField = KSPBAS1.KspGetField(iFieldPos, Str)
+            G_TemperatureAttachmentDEFAULT(iSlotNo - 1) = Val(sField)
+            iSlotNo = iSlotNo + 1
+        Loop Until iSlotNo > 8
 
         'テンポラのINIファイル第１行
         Str = ""
@@ -1088,13 +1088,13 @@ Module ModEcoKeeperMain
         Next
         'テンポラのINIファイル第１行
         Str = DoGetIniString(strSection, "ATTACHMENTMOJIDEFAULT", Str, G_SystemIniPath)
-        GRECNT = 1
-        GRECNT3 = 1
+        iFieldPos = 1
+        iSlotNo = 1
         Do
-            sField = KSPBAS1.KspGetField(GRECNT, Str)
-            G_TemperatureAttachMOJIDEFAULT(GRECNT3 - 1) = Val(sField)
-            GRECNT3 = GRECNT3 + 1
-        Loop Until GRECNT3 > 8
+            sField = KSPBAS1.KspGetField(iFieldPos, Str)
+            G_TemperatureAttachMOJIDEFAULT(iSlotNo - 1) = Val(sField)
+            iSlotNo = iSlotNo + 1
+        Loop Until iSlotNo > 8
 
         '*******************
         Call DoSetAttathmentInfToDEFAULT()
@@ -1114,13 +1114,13 @@ Module ModEcoKeeperMain
         Next
         'テンポラのINIファイル第１行
         Str = DoGetIniString(strSection, "ATTACHMENTTEMP", Str, G_SystemIniPath)
-        GRECNT = 1
-        GRECNT3 = 1
+        iFieldPos = 1
+        iSlotNo = 1
         Do
-            sField = KSPBAS1.KspGetField(GRECNT, Str)
-            G_TemperatureAttachment(GRECNT3 - 1) = Val(sField)
-            GRECNT3 = GRECNT3 + 1
-        Loop Until GRECNT3 > 8
+            sField = KSPBAS1.KspGetField(iFieldPos, Str)
+            G_TemperatureAttachment(iSlotNo - 1) = Val(sField)
+            iSlotNo = iSlotNo + 1
+        Loop Until iSlotNo > 8
 
         'テンポラのINIファイル第１行
         Str = ""
@@ -1133,13 +1133,13 @@ Module ModEcoKeeperMain
         Next
         'テンポラのINIファイル第１行
         Str = DoGetIniString(strSection, "ATTACHMENTMOJI", Str, G_SystemIniPath)
-        GRECNT = 1
-        GRECNT3 = 1
+        iFieldPos = 1
+        iSlotNo = 1
         Do
-            sField = KSPBAS1.KspGetField(GRECNT, Str)
-            G_TemperatureAttachMOJI(GRECNT3 - 1) = Val(sField)
-            GRECNT3 = GRECNT3 + 1
-        Loop Until GRECNT3 > 8
+            sField = KSPBAS1.KspGetField(iFieldPos, Str)
+            G_TemperatureAttachMOJI(iSlotNo - 1) = Val(sField)
+            iSlotNo = iSlotNo + 1
+        Loop Until iSlotNo > 8
 
     End Sub
     Public Sub DoSetAttathmentInfToDEFAULT()
