@@ -49,11 +49,11 @@ Module ModEcoKeeperParameter
         Dim ii As Integer
         Dim wkKey As String
         Dim wkDef As String
-        Dim wkFLULDRFile As String
+        Dim wkFullPath As String
 
 
         ' *ＥｃｏＫｅｅｐｅｒ－パラメータファイルフルパス名生成
-        wkFLULDRFile = ModEcoKeeperFile.DoMakeEcoKeeperParameterFileFullPath()
+        wkFullPath = ModEcoKeeperFile.DoMakeEcoKeeperParameterFileFullPath()
 
 
         wkDef = ""
@@ -61,7 +61,7 @@ Module ModEcoKeeperParameter
             ' Keys run from "ITEM01" to "ITEM16" in section "PARAM". The read and the write must
             ' build them the same way.
             wkKey = "ITEM" + Format(CInt(ii), "00")
-            G_EcoKeeperParameter(ii) = ModEcoKeeperLib.DoGetIniString2(sSEC, wkKey, wkDef, wkFLULDRFile)
+            G_EcoKeeperParameter(ii) = ModEcoKeeperLib.DoGetIniString2(sSEC, wkKey, wkDef, wkFullPath)
         Next
 
 
@@ -75,15 +75,15 @@ Module ModEcoKeeperParameter
     Sub DoWriteEcoKeeperParameter()
         Dim ii As Integer
         Dim wkKey As String
-        Dim wkFLULDRFile As String
+        Dim wkFullPath As String
 
 
         ' *ＥｃｏＫｅｅｐｅｒ－パラメータファイルフルパス名生成
-        wkFLULDRFile = ModEcoKeeperFile.DoMakeEcoKeeperParameterFileFullPath()
+        wkFullPath = ModEcoKeeperFile.DoMakeEcoKeeperParameterFileFullPath()
 
         For ii = 1 To GC_ECOKEEPER_PARA_CNT
             wkKey = "ITEM" + Format(CInt(ii), "00")
-            ModEcoKeeperLib.DoSetIniString(sSEC, wkKey, G_EcoKeeperParameter(ii), wkFLULDRFile)
+            ModEcoKeeperLib.DoSetIniString(sSEC, wkKey, G_EcoKeeperParameter(ii), wkFullPath)
         Next
 
     End Sub
