@@ -60,7 +60,7 @@ Module ModEcoKeeperParameter
         For ii = 1 To GC_ECOKEEPER_PARA_CNT
             ' Keys run from "ITEM01" to "ITEM16" in section "PARAM". The read and the write must
             ' build them the same way.
-            wkKey = "ITEM" + Format(CInt(ii), "00")
+            wkKey = "ITEM" + Format(ii, "00")
             G_EcoKeeperParameter(ii) = ModEcoKeeperLib.DoGetIniString2(sSEC, wkKey, wkDef, wkFullPath)
         Next
 
@@ -82,7 +82,7 @@ Module ModEcoKeeperParameter
         wkFullPath = ModEcoKeeperFile.DoMakeEcoKeeperParameterFileFullPath()
 
         For ii = 1 To GC_ECOKEEPER_PARA_CNT
-            wkKey = "ITEM" + Format(CInt(ii), "00")
+            wkKey = "ITEM" + Format(ii, "00")
             ModEcoKeeperLib.DoSetIniString(sSEC, wkKey, G_EcoKeeperParameter(ii), wkFullPath)
         Next
 
