@@ -43,7 +43,7 @@ Public Class FrmEcoPowerMeterOpe
         ' Only the single character after the first "(" is read. A digit gives the word count, so
         ' "(2" gives 2. Any other character gives 0, and no count above 9 can be expressed.
         nWK = Val(sDataRegStr.Substring(iRet, 1))
-        DoRetNumWordOnly = CInt(nWK)
+        DoRetNumWordOnly = nWK
     End Function
 
     '******************************************************
@@ -87,7 +87,7 @@ Public Class FrmEcoPowerMeterOpe
             DoRetDataRegAdrOnly = -1
             Exit Function
         End If
-        DoRetDataRegAdrOnly = CInt(nWK)
+        DoRetDataRegAdrOnly = nWK
     End Function
 
     '******************************************************
