@@ -314,13 +314,6 @@ Module ModProtocol
 
                                     If DoProtocol_IsPowerMeterCmdEnd() Then
 
-                                        If G_Debug1 > 0 Then
-                                            Dim sTMPTEST As String
-                                            Dim sTMPTEST2 As String
-                                            sTMPTEST = DoPanaPowerMeter_Rcv2Str(G_Protocol_MEWTOCOLRcvDataCnt)
-                                            sTMPTEST2 = DoPanaPowerMeter_Sav2Str(G_Protocol_MEWTOCOLSavDataCnt)
-                                        End If
-
                                         sTMPSAV = DoPanaPowerMeter_Sav2Str(G_Protocol_MEWTOCOLSavDataCnt)
                                         ' Below 30 saved characters the data is only logged. The
                                         ' save buffer is kept and later frames append to it.
