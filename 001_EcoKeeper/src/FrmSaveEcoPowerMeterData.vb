@@ -143,8 +143,7 @@ Public Class FrmSaveEcoPowerMeterData
 
             ' Fields 5 to 15, eleven in all, are passed over to reach daily use power in field 16.
             For j As Integer = 5 To 15
-                Dim strXXX As String
-                strXXX = KspGetField(intPP, strNode)
+                Call KspGetField(intPP, strNode)
             Next
 
             Dim dblDailyUsePower As Double
