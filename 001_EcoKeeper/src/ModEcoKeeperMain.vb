@@ -1059,7 +1059,7 @@ Module ModEcoKeeperMain
         Str = ""
         ' This builds the comma list used when the key is missing. With the declared values it is
         ' "1,1,1,1,1,1,1,1".
-        For i = 1 To 8
+        For i = 1 To C_ATTACHCNT
             If i = 1 Then
                 Str = G_TemperatureAttachmentDEFAULT(i - 1).ToString
             Else
@@ -1075,11 +1075,11 @@ Module ModEcoKeeperMain
             sField = KSPBAS1.KspGetField(iFieldPos, Str)
             G_TemperatureAttachmentDEFAULT(iSlotNo - 1) = Val(sField)
             iSlotNo = iSlotNo + 1
-        Loop Until iSlotNo > 8
+        Loop Until iSlotNo > C_ATTACHCNT
 
         'テンポラのINIファイル第１行
         Str = ""
-        For i = 1 To 8
+        For i = 1 To C_ATTACHCNT
             If i = 1 Then
                 Str = G_TemperatureAttachMOJIDEFAULT(i - 1).ToString
             Else
@@ -1094,7 +1094,7 @@ Module ModEcoKeeperMain
             sField = KSPBAS1.KspGetField(iFieldPos, Str)
             G_TemperatureAttachMOJIDEFAULT(iSlotNo - 1) = Val(sField)
             iSlotNo = iSlotNo + 1
-        Loop Until iSlotNo > 8
+        Loop Until iSlotNo > C_ATTACHCNT
 
         '*******************
         Call DoSetAttathmentInfToDEFAULT()
@@ -1105,7 +1105,7 @@ Module ModEcoKeeperMain
         ' DoSetAttathmentInfToDEFAULT has just copied the DEFAULT lists into the working arrays.
         ' The fallback string built here therefore comes from the DEFAULT keys, not from the
         ' initial 9s.
-        For i = 1 To 8
+        For i = 1 To C_ATTACHCNT
             If i = 1 Then
                 Str = G_TemperatureAttachment(i - 1).ToString
             Else
@@ -1120,11 +1120,11 @@ Module ModEcoKeeperMain
             sField = KSPBAS1.KspGetField(iFieldPos, Str)
             G_TemperatureAttachment(iSlotNo - 1) = Val(sField)
             iSlotNo = iSlotNo + 1
-        Loop Until iSlotNo > 8
+        Loop Until iSlotNo > C_ATTACHCNT
 
         'テンポラのINIファイル第１行
         Str = ""
-        For i = 1 To 8
+        For i = 1 To C_ATTACHCNT
             If i = 1 Then
                 Str = G_TemperatureAttachMOJI(i - 1).ToString
             Else
@@ -1139,7 +1139,7 @@ Module ModEcoKeeperMain
             sField = KSPBAS1.KspGetField(iFieldPos, Str)
             G_TemperatureAttachMOJI(iSlotNo - 1) = Val(sField)
             iSlotNo = iSlotNo + 1
-        Loop Until iSlotNo > 8
+        Loop Until iSlotNo > C_ATTACHCNT
 
     End Sub
     Public Sub DoSetAttathmentInfToDEFAULT()
@@ -1149,13 +1149,13 @@ Module ModEcoKeeperMain
         '*************************************************************************************
     End Sub
     Public Sub DoSetAttathmentInfToDEFAULT_BASE()
-        For i = 1 To 8
+        For i = 1 To C_ATTACHCNT
             G_TemperatureAttachment(i - 1) = G_TemperatureAttachmentDEFAULT(i - 1)
         Next i
 
     End Sub
     Public Sub DoSetAttathmentInfToDEFAULT_MOJI()
-        For i = 1 To 8
+        For i = 1 To C_ATTACHCNT
             G_TemperatureAttachMOJI(i - 1) = G_TemperatureAttachMOJIDEFAULT(i - 1)
         Next i
 
@@ -1199,7 +1199,7 @@ Module ModEcoKeeperMain
         strSection = "GRAPHACTION"
         'テンポラのINIファイル第１行
         Str = ""
-        For i = 1 To 8
+        For i = 1 To C_ATTACHCNT
             If i = 1 Then
                 Str = G_TemperatureAttachment(i - 1).ToString
             Else
@@ -1211,7 +1211,7 @@ Module ModEcoKeeperMain
 
         'テンポラのINIファイル第１行
         Str = ""
-        For i = 1 To 8
+        For i = 1 To C_ATTACHCNT
             If i = 1 Then
                 Str = G_TemperatureAttachMOJI(i - 1).ToString
             Else
