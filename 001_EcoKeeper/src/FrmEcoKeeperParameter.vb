@@ -72,7 +72,7 @@ Public Class FrmEcoKeeperParameter
         ' All 16 slots are joined in index order into the payload sent to the device, so slot
         ' order is the data layout.
         buf = ""
-        For ii = 1 To 16
+        For ii = 1 To GC_ECOKEEPER_PARA_CNT
             buf = buf & G_EcoKeeperParameter(ii)
         Next
         Loc_sParameter = buf
@@ -85,7 +85,7 @@ Public Class FrmEcoKeeperParameter
     ''' </summary>
     Private Function DoChangeCheck() As Integer
         Dim ii As Integer
-        For ii = 1 To 16
+        For ii = 1 To GC_ECOKEEPER_PARA_CNT
             ' Both hold the command form; compared as numbers through Val, so text that differs
             ' only in format, such as "0100" and "100", is not counted as a change.
             If Val(G_EcoKeeperParameter(ii)) <> Val(G_EcoKeeperParameterSaveTemp(ii)) Then Return 1
@@ -157,7 +157,7 @@ Public Class FrmEcoKeeperParameter
 
         ' Every slot starts as "0000", so any slot the ini load does not fill keeps that value in
         ' the payload.
-        For ii = 1 To 16
+        For ii = 1 To GC_ECOKEEPER_PARA_CNT
             G_EcoKeeperParameter(ii) = C_ONOFF_OF
         Next
         DoInitScreen()
@@ -268,9 +268,9 @@ Public Class FrmEcoKeeperParameter
             End If
 
 
-            tmpStartAddress = 860
-            ' 16 matches the 16 slots joined in DoGetScreen.
-            tmpVariableLen = 16
+            tmpStartAddress = GC_ECOKEEPER_PARA_STA
+            ' The count matches the 16 slots joined in DoGetScreen.
+            tmpVariableLen = GC_ECOKEEPER_PARA_CNT
 
             Dim tmpData As String
 
