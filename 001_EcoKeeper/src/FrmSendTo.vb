@@ -15,7 +15,7 @@ Public Class FrmSENDTO
 #Region "入力値チェック、データ取得"
     Private Function DoGetScreenData() As Integer
         ' Upper bound 8 gives indices 0 to 8; index 0 is unused so slots match G_SendTo(1) to (8).
-        Dim WSendTo(8) As String
+        Dim WSendTo(GC_SENDTO_MAX) As String
 
         WSendTo(1) = txtSendTo01.Text.Trim
         WSendTo(2) = txtSendTo02.Text.Trim
@@ -28,7 +28,7 @@ Public Class FrmSENDTO
 
         ' G_SendTo is overwritten only after all eight boxes are trimmed, and empty boxes are
         ' stored as empty strings.
-        For Ctr As Integer = 1 To 8
+        For Ctr As Integer = 1 To GC_SENDTO_MAX
             G_SendTo(Ctr) = WSendTo(Ctr)
         Next 
 

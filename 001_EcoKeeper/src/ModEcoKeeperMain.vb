@@ -1533,7 +1533,7 @@ Module ModEcoKeeperMain
         strSection = "SENDTO"
 
         ' This writes G_SendTo(1) to (8) as ADDRESS01 to ADDRESS08. Slot 0 is never written.
-        For i = 1 To 8
+        For i = 1 To GC_SENDTO_MAX
             KSPDoSetIniString(strSection, "ADDRESS" & i.ToString("00"), G_SendTo(i), strIniPath)
         Next
 

@@ -20,7 +20,7 @@ Module ModMail
         Dim sSystemIniPath As String = G_SystemIniPath              'SystemIniファイルパス
         Dim sETCNAME As String = "SENDTO"
         Dim I As Integer
-        For I = 1 To 8
+        For I = 1 To GC_SENDTO_MAX
             ' The slot is cleared first so the value passed as the default is always empty, never
             ' an address left from an earlier read.
             G_SendTo(I) = ""
@@ -117,7 +117,7 @@ Module ModMail
         Dim I As Integer
         sMailSndTO = ""
         '------- リストをカンマ区切に結合する
-        For I = 1 To 8
+        For I = 1 To GC_SENDTO_MAX
             If G_SendTo(I).Trim = "" Then
                 '---ブランク時は何もしない
             Else
