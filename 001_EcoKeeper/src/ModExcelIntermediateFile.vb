@@ -113,7 +113,7 @@ Module ModExcelIntermediateFile
 
         ' Days 1 to 31 share the AGGREGATE2 section with the ITEM00 header. Each row holds the
         ' ENESAVE, CONVENS and OPEHOUR values in that order.
-        For i = 1 To 31 Step 1
+        For i = 1 To GC_DAILY_MAX Step 1
             sRec = KSPDoGetIniString2(def_section, def_ITEM & i.ToString("00"), "", sFullPath)
             nCurPosHonban = 1
             G_DAILY_ENESAVE(i) = Val(KspGetField(nCurPosHonban, sRec))
@@ -212,7 +212,7 @@ Module ModExcelIntermediateFile
         KSPDoSetIniString(def_section, def_ITEM & "00", sDat, sFullPath)
 
         ''書込-----------［1日]
-        For i = 1 To 31 Step 1
+        For i = 1 To GC_DAILY_MAX Step 1
             ' A day whose three values are all 0 is stored as an empty value instead of
             ' "0.00,0.00,0.0".
             If (G_DAILY_ENESAVE(i) = 0 And G_DAILY_CONVENS(i) = 0 And G_DAILY_OPEHOUR(i) = 0) Then

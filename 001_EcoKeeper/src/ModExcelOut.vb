@@ -43,9 +43,9 @@ Module ModExcelOut
     '
     Public G_XLS_HOUR_Diff(GC_XLS_MAXMONTHDATA) As Double ' 向こう1時間の運転時間
     '
-    Public G_DAILY_ENESAVE(31) As Double     ' 省エネ
-    Public G_DAILY_CONVENS(31) As Double     ' 従来
-    Public G_DAILY_OPEHOUR(31) As Double
+    Public G_DAILY_ENESAVE(GC_DAILY_MAX) As Double     ' 省エネ
+    Public G_DAILY_CONVENS(GC_DAILY_MAX) As Double     ' 従来
+    Public G_DAILY_OPEHOUR(GC_DAILY_MAX) As Double
 
 
     Public G_DailyOperationTime_SUM As Double = 0
