@@ -127,7 +127,7 @@ Module ModExcelIntermediateFile
 
         ' 31 * 24 = 744 entries with three-digit keys ITEM001 to ITEM744. All 744 are read even if
         ' fewer were saved, and a missing key becomes "".
-        For i = 1 To 31 * 24 Step 1
+        For i = 1 To GC_XLS_MAXMONTHDATA Step 1
             G_XLS_MONTHDATA(i) = KSPDoGetIniString2(def_section, def_ITEM & i.ToString("000"), "", sFullPath)
         Next i
 
