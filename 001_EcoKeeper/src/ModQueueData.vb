@@ -9,7 +9,7 @@ Module ModQueueDATA
     Public Sub DoSetQueueDATA_CheckMax(ByVal sMsg As String)
         ' More than 1024 waiting records causes a clear of all of them, not only the oldest.
         ' Example: at 1025 the queue is emptied, and after this add it holds 1.
-        If DoRetQueueCntDATA() > 1024 Then
+        If DoRetQueueCntDATA() > GC_MAX_QUEUE Then
             DoClearQueueDATA()
         End If
         DoSetQueueDATA(sMsg)
@@ -17,7 +17,7 @@ Module ModQueueDATA
 
     Public Function DoIfMAXQueueDATA() As Boolean
 
-        If DoRetQueueCntDATA() > 1024 Then
+        If DoRetQueueCntDATA() > GC_MAX_QUEUE Then
             Return True
         End If
         Return False

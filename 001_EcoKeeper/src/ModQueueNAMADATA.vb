@@ -7,13 +7,13 @@ Module ModQueueNAMADATA
     Public Sub DoSetQueueNAMADATA_CheckMax(ByVal sMsg As String)
         ' The test is "> 1024", so the queue can hold 1025 items; the next set then drops the
         ' whole backlog, not just the oldest item.
-        If (DoRetQueueCntNAMADATA() > 1024) Then
+        If (DoRetQueueCntNAMADATA() > GC_MAX_QUEUE) Then
             DoClearQueueNAMADATA()
         End If
         DoSetQueueNAMADATA(sMsg)
     End Sub
     Public Function DoIfMAXQueueNAMADATA() As Boolean
-        If (DoRetQueueCntNAMADATA() > 1024) Then
+        If (DoRetQueueCntNAMADATA() > GC_MAX_QUEUE) Then
             Return True
         Else
             Return False
