@@ -428,7 +428,7 @@ Module ModEcoKeeperMain
         Omron.G_Rcv_2 = ""
 
         ModProtocol.G_EcoKeeperStatusReqFlg = 0
-        For i = 1 To 4
+        For i = 1 To GC_ECOKEEPERACTIONMAX
             ModProtocol.G_EcoKeeperAction(i) = 0
         Next
         ' The header length constant (12) is used here as the alarm count, so slots 1 to 12 are
