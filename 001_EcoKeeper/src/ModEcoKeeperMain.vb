@@ -750,7 +750,7 @@ Module ModEcoKeeperMain
         ' the flag at 0 gives slots 1 and 2, so the count is 2; with the flag on, slot 3 is added
         ' and the count is 3. OMRON gives 2. A LEN04 in the file counts only if slot 3 is set.
         G_PWMeter_NumAdr = 0
-        For i = 1 To 4
+        For i = 1 To GC_PWMETER_NUMADR
             G_PowerMeter_StartAdr(i) = Val(KSPDoGetIniString(strSection, "ADR" & i.ToString("00"), G_PowerMeter_StartAdr(i).ToString, strIniPath))  '開始アドレス
             G_PowerMeter_DataLeng(i) = Val(KSPDoGetIniString(strSection, "LEN" & i.ToString("00"), G_PowerMeter_DataLeng(i).ToString, strIniPath))  'データ長
             ' Exit For stops at the first empty slot, so later slots are neither read from the
