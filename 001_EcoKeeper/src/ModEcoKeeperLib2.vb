@@ -291,7 +291,7 @@ Module ModEcoKeeperLib2
         intCNT = 0
         While Not fileReader.EndOfStream
             ' Stop after 48 matches, the number of half-hour slots per day in G_Dat.
-            If intCNT >= 48 Then Exit While
+            If intCNT >= GC_MAXDATPHASE Then Exit While
             sBuf = fileReader.ReadLine()
             intPnt = 1
             sField = KspGetField(intPnt, sBuf)
@@ -380,7 +380,7 @@ L2:
         FileOpen(iRetFF, sFullPath, OpenMode.Output)
         s1MData = Right$(Format(intYear, "0000"), 2) & "/" & Right$(Format(intMonth, "00"), 2) & "/" & Right$(Format(intDate, "00"), 2)
         PrintLine(iRetFF, s1MData)
-        For intTCnt = 1 To 48
+        For intTCnt = 1 To GC_MAXDATPHASE
             s1MData = DoMake1TemperatureSaveData(intYear, intMonth, intDate, intTCnt, G_Dat(intDate, intTCnt))
             PrintLine(iRetFF, s1MData)
         Next intTCnt
@@ -428,7 +428,7 @@ L2:
         s1MData = Right$(Format(intYear, "0000"), 2) & "/" & Right$(Format(intMonth, "00"), 2)
         PrintLine(iRetFF, s1MData)
         For intDate = 1 To intNumberOfDate
-            For intTCnt = 1 To 48
+            For intTCnt = 1 To GC_MAXDATPHASE
                 s1MData = DoMake1EcoSaveData(intYear, intMonth, intDate, intTCnt, G_Dat(intDate, intTCnt))
                 PrintLine(iRetFF, s1MData)
             Next intTCnt
