@@ -476,9 +476,9 @@ Module ModEcoKeeperMain
     Public Sub DoInitEcoKeeperData(ByRef T As T_EcoKeeperData)
         T.YMD = ""
         T.HM = ""
-        ' ReDim (15) gives 16 slots, 0 to 15, each set to "".
-        ReDim T.DataValue(15)
-        For i = 0 To 15
+        ' ReDim to the column max (15) gives 16 slots, 0 to 15, each set to "".
+        ReDim T.DataValue(GC_EcoKeeperData_ColMax)
+        For i = 0 To GC_EcoKeeperData_ColMax
             T.DataValue(i) = ""
         Next
     End Sub
@@ -490,8 +490,8 @@ Module ModEcoKeeperMain
     Public Sub DoInitPowerMeterData(ByRef T As T_PowerMaterData)
         T.YMD = ""
         T.HM = ""
-        ReDim T.DataValue(15)
-        For i = 0 To 15
+        ReDim T.DataValue(GC_PowerMaterData_ColMax)
+        For i = 0 To GC_PowerMaterData_ColMax
             T.DataValue(i) = ""
         Next
     End Sub
@@ -514,9 +514,9 @@ Module ModEcoKeeperMain
         T.YYYY = 0
         T.MM = 0
         T.DD = 0
-        ' (48) gives 49 rows, 0 to 48, each set up through DoInitEcoKeeperData.
-        ReDim T.Data(48)
-        For i = 0 To 48
+        ' The row max (48) gives 49 rows, 0 to 48, each set up through DoInitEcoKeeperData.
+        ReDim T.Data(GC_EcoKeeperFile_RowMax)
+        For i = 0 To GC_EcoKeeperFile_RowMax
             DoInitEcoKeeperData(T.Data(i))
         Next
     End Sub
@@ -534,8 +534,8 @@ Module ModEcoKeeperMain
         T.YYYY = 0
         T.MM = 0
         T.DD = 0
-        ReDim T.Data(48)
-        For i = 0 To 48
+        ReDim T.Data(GC_PowerMaterFile_RowMax)
+        For i = 0 To GC_PowerMaterFile_RowMax
             DoInitPowerMeterData(T.Data(i))
         Next
     End Sub

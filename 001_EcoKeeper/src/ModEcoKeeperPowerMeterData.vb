@@ -219,8 +219,8 @@ Module ModEcoKeeperPowerMeterData
         Dim i As Integer
         Dim j As Integer
 
-        For i = 1 To 48
-            For j = 1 To 15
+        For i = 1 To GC_EcoKeeperFile_RowMax
+            For j = 1 To GC_EcoKeeperData_ColMax
                 Select Case G_EcoKeeperDataType(j)
                     Case ModEcoKeeperMain.EcoKeeperDataType.IsPowData
                         dist.DataValue(j) = ModEcoKeeperMain.DoMaxStrData(dist.DataValue(j), src.Data(i).DataValue(j)).ToString
@@ -242,7 +242,7 @@ Module ModEcoKeeperPowerMeterData
 
         Dim i As Integer
 
-        For i = 1 To 48
+        For i = 1 To GC_EcoKeeperFile_RowMax
             Select Case iType
                 Case ModEcoKeeperMain.EcoKeeperDataType.IsPowData
                     dist.DataValue(ColNo) = ModEcoKeeperMain.DoMaxStrData(dist.DataValue(ColNo), src.Data(i).DataValue(ColNo)).ToString
@@ -278,7 +278,7 @@ Module ModEcoKeeperPowerMeterData
         Dim hCnt As Integer
 
 
-        For hCnt = 1 To 48
+        For hCnt = 1 To GC_PowerMaterFile_RowMax
             Select Case iType
                 Case ModEcoKeeperMain.EcoKeeperDataType.IsPowData
                     dist.DataValue(distCol) = ModEcoKeeperMain.DoMaxStrData(dist.DataValue(distCol), src.Data(hCnt).DataValue(ColNum)).ToString
