@@ -46,7 +46,7 @@ Public Class GraphTests
         Next
     End Sub
 
-    ' Sets the graph type and runs the program's own DoDataRead (FrmMain.3.vb) for it.
+    ' Sets the graph type and runs the program's own DoDataRead (FrmMain.GraphDataRead.vb) for it.
     Private Sub Load(t As ClsGlaphView.GraphTypes)
         clGlaph.DoSetGraphType(t)
         Dim frm As Object = Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(FrmMain))

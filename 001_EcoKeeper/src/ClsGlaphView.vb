@@ -2,7 +2,7 @@ Option Strict Off
 Option Explicit On
 
 ''' <summary>
-''' グラフの読込み種類。DoDataRead (FrmMain.3.vb) の各 Case が読むデータを決める。
+''' グラフの読込み種類。DoDataRead (FrmMain.GraphDataRead.vb) の各 Case が読むデータを決める。
 ''' GRAPH_TREND_MODE (4) には Case がなく何も読まない。DoCngKirikaeModeSUB は 4 で kW/kWh 表示に限る。
 ''' </summary>
 Public Enum DEF_GRAPH_CALSS
