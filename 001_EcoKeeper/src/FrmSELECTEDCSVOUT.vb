@@ -101,7 +101,8 @@ Public Class FrmSELECTEDCSVOUT
             End Select
             n += 1
             ' The end test runs after the day is written, so the To date is included. DoGetScreen
-            ' rejects a From later than To, which lets the walk reach the To date.
+            ' rejects a From later than To and a To day that its month lacks, which lets the walk
+            ' reach the To date.
             If intY = LocTO_Y And intM = LocTO_M And intD = LocTO_D Then Exit Do
             intD += 1
             If intD > intdays Then
@@ -587,6 +588,11 @@ Public Class FrmSELECTEDCSVOUT
         End If
 
         If LocTO_Y < 2000 Or LocTO_M < 1 Or LocTO_M > 12 Then
+            DoErrMsg2()
+            txtTo.Focus()
+            Return -6
+        End If
+        If LocTO_D < 1 Or LocTO_D > KSPDaysInMonth(LocTO_Y, LocTO_M) Then
             DoErrMsg2()
             txtTo.Focus()
             Return -6
