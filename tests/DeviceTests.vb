@@ -100,6 +100,13 @@ Public Class DeviceTests
         Assert.Contains(",02,12.34,500.0,", DoDayLine("01"))
         Assert.Contains(",03,", DoDayLine("02"))
         Assert.Contains(",01,25.3,", DoDayLine("00"))
+        ' A reply stamped before midnight and saved after it joins the hours already in its day's file.
+        Dim sDay As String = Now.AddDays(-1).ToString("yyyyMMdd")
+        Dim f As String = Path.Combine(Loc_Dir, "EcoKeeper1", sDay.Substring(0, 4), "00", sDay & ".TXT")
+        Directory.CreateDirectory(Path.GetDirectoryName(f))
+        File.WriteAllText(f, sDay & ",220000,01,21.0" & vbCrLf)
+        DoSaveEcoKeeperFile(sDay & ",230000,01,22.0")
+        Assert.Equal({sDay & ",220000,01,21.0", sDay & ",230000,01,22.0"}, File.ReadAllLines(f).Where(Function(l) l <> ""))
     End Sub
 
     <Fact>

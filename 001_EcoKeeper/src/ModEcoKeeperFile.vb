@@ -41,7 +41,7 @@ Module ModEcoKeeperFile
     Public Const C_FILETYPE_ECOKEEPER As Integer = 1
     Public Const C_FILETYPE_POWERMETR As Integer = 2
 
-    Public Sub DoInit_EcoKeeperSaveFile()
+    Public Sub DoInit_EcoKeeperSaveFile(Optional ByVal sYYYYMMDD As String = "")
         Dim strYYYYMMDD As String
         Dim IntI As Integer
         Dim i_MultiPuposeNo As Integer = 0
@@ -84,8 +84,10 @@ Module ModEcoKeeperFile
             G_PowerMetrData_Comment(IntI) = ""
         Next
 
-        G_EcoKeeperData_Today = KSPToday2()
-        G_PowerMetrData_Today = KSPToday2()
+        ' The record's own day, so that a record stamped before midnight joins that day's hours.
+        If sYYYYMMDD = "" Then sYYYYMMDD = KSPToday2()
+        G_EcoKeeperData_Today = sYYYYMMDD
+        G_PowerMetrData_Today = sYYYYMMDD
 
         For IntI = 0 To GC_MAX_HOUR1Day
             G_EcoKeeperData_1Day(IntI) = ""
@@ -198,7 +200,7 @@ Module ModEcoKeeperFile
         '日付が変わったので初期化
         '-----------------------------------------------------------------
         If G_EcoKeeperData_Today.Length = 0 Or sYYYYMMDD <> G_EcoKeeperData_Today Then
-            Call DoInit_EcoKeeperSaveFile()
+            Call DoInit_EcoKeeperSaveFile(sYYYYMMDD)
         End If
 
         '-----------------------------------------------------------------
@@ -266,7 +268,7 @@ Module ModEcoKeeperFile
         '日付が変わったので初期化
         '-----------------------------------------------------------------
         If G_PowerMetrData_Today.Length = 0 Or sYYYYMMDD <> G_PowerMetrData_Today Then
-            Call DoInit_EcoKeeperSaveFile()
+            Call DoInit_EcoKeeperSaveFile(sYYYYMMDD)
         End If
 
         '-----------------------------------------------------------------
@@ -350,7 +352,7 @@ Module ModEcoKeeperFile
         '日付が変わったので初期化
         '-----------------------------------------------------------------
         If G_PowerMetrData_Today.Length = 0 Or sYYYYMMDD <> G_PowerMetrData_Today Then
-            Call DoInit_EcoKeeperSaveFile()
+            Call DoInit_EcoKeeperSaveFile(sYYYYMMDD)
         End If
 
         '-----------------------------------------------------------------
