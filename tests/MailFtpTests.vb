@@ -87,11 +87,11 @@ Public Class MailFtpTests
         Directory.CreateDirectory(Loc_Srv)
         File.WriteAllText(Loc_Data & "/a.txt", "a")
         File.WriteAllText(Loc_Data & "/00/20240205.TXT", "day")
-        StartServer("-m pyftpdlib -i 127.0.0.1 -p {0} -w -u user -P pass -d " & Loc_Srv)
+        StartServer("-m pyftpdlib -i 127.0.0.1 -p {0} -w -u user -P p@ss/1 -d " & Loc_Srv)     ' a password that a URL must carry encoded
         DoStart(30)
         Dim dlg As FrmFTPSet = Open(Of FrmFTPSet)(AddressOf G_Main.FTP基本設定ToolStripMenuItem.PerformClick)
         UI(Sub()
-               dlg.txtHostName.Text = "127.0.0.1:" & Loc_Port : dlg.txtUserID.Text = "user" : dlg.txtPassword.Text = "pass"
+               dlg.txtHostName.Text = "127.0.0.1:" & Loc_Port : dlg.txtUserID.Text = "user" : dlg.txtPassword.Text = "p@ss/1"
            End Sub)
         Return dlg
     End Function

@@ -234,7 +234,7 @@ Module ModFTPUpload
 
 
         'プロセス実行
-        sCmd = "/console /script=" & C_DBLQUAT & sFullPathScript & C_DBLQUAT & Space(1) & "/parameter" & Space(1) & sHostname & Space(1) & sUserID & Space(1) & sPass    ' quoted, as the folder may hold spaces
+        sCmd = "/console /script=" & C_DBLQUAT & sFullPathScript & C_DBLQUAT & Space(1) & "/parameter" & Space(1) & sHostname & Space(1) & Uri.EscapeDataString(sUserID) & Space(1) & Uri.EscapeDataString(sPass)    ' quoted, as the folder may hold spaces; user and password go into the script's URL, so they are URL-encoded
 
         If (G_FTP_FTPLOG = 0) Then
             DoExecProc5MULTI(sWinSCPExe, sCmd)

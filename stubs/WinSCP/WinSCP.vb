@@ -2,9 +2,10 @@ Option Strict On
 ' Stand-in for WinSCP.exe (FTP.INI WINSCPEXE) as ModFTPUpload.DoFTPUpload_BYWinSCP runs it:
 '   WinSCP.exe /console /script=FILE /parameter HOST USER PASSWORD
 ' It carries out, with FtpWebRequest, the script ModFTPUpload writes (Shift-JIS, %1% %2% %3% =
-' the /parameter values): "open ftp://USER:PASS@HOST" (or "open ftps://... -explicitssl" for
-' explicit TLS; HOST may carry ":port"), "cd DIR", "lcd "LOCAL"", "synchronize remote" (every file under
-' the local folder is uploaded to the remote one, subfolders made as needed), "close", "exit".
+' the /parameter values): "open ftp://USER:PASS@HOST" (USER and PASS URL-encoded; or "open
+' ftps://... -explicitssl" for explicit TLS; HOST may carry ":port"), "cd DIR", "lcd "LOCAL"",
+' "synchronize remote" (every file under the local folder is uploaded to the remote one,
+' subfolders made as needed), "close", "exit".
 ' Other commands are skipped. Exit code 0, or 1 with the error text.
 Imports System.IO
 Imports System.Net
@@ -34,10 +35,10 @@ Module WinSCP
                     Case "open"
                         Dim sUrl As String = sRest.Split(" "c)(0)
                         Loc_Ssl = sUrl.StartsWith("ftps://")
-                        sUrl = sUrl.Substring(sUrl.IndexOf("://") + 3)
+                        sUrl = sUrl.Substring(sUrl.IndexOf("://") + 3).Split("/"c)(0)     ' the URL's authority: USER:PASS@HOST
                         Dim nAt As Integer = sUrl.LastIndexOf("@"c)
                         Dim sUser() As String = sUrl.Substring(0, nAt).Split(New Char() {":"c}, 2)
-                        Loc_Cred = New NetworkCredential(sUser(0), If(sUser.Length > 1, sUser(1), ""))
+                        Loc_Cred = New NetworkCredential(Uri.UnescapeDataString(sUser(0)), Uri.UnescapeDataString(If(sUser.Length > 1, sUser(1), "")))
                         Loc_Url = "ftp://" & sUrl.Substring(nAt + 1).TrimEnd("/"c) & "/"
                     Case "cd"
                         Loc_Url = Loc_Url & sRest.Trim("/"c) & "/"
