@@ -567,9 +567,11 @@ Partial Public Class FrmMain
         End If
 
         Try
-            ' Saves InitialImage, not Image. When it is Nothing, the exception is caught and shown
-            ' as a save failure.
-            PictureBox1.InitialImage.Save(sMyFullName, System.Drawing.Imaging.ImageFormat.Jpeg)
+            ' The graph is drawn by PictureBox1_Paint, so the picture box is rendered as shown.
+            Dim image As Bitmap = New Bitmap(PictureBox1.Width, PictureBox1.Height)
+            PictureBox1.DrawToBitmap(image, New System.Drawing.Rectangle(0, 0, PictureBox1.Width, PictureBox1.Height))
+            image.Save(sMyFullName, System.Drawing.Imaging.ImageFormat.Jpeg)
+            image.Dispose()
             sMyFullName = sMyFullName + vbCrLf + "の保存が完了しました。"
             MsgBox(sMyFullName, , "JPGファイルの保存")
             DoSavePICFile = 0
