@@ -39,7 +39,7 @@ Module WinSCP
                         Dim nAt As Integer = sUrl.LastIndexOf("@"c)
                         Dim sUser() As String = sUrl.Substring(0, nAt).Split(New Char() {":"c}, 2)
                         Loc_Cred = New NetworkCredential(Uri.UnescapeDataString(sUser(0)), Uri.UnescapeDataString(If(sUser.Length > 1, sUser(1), "")))
-                        Loc_Url = "ftp://" & sUrl.Substring(nAt + 1).TrimEnd("/"c) & "/"
+                        Loc_Url = "ftp://" & sUrl.Substring(nAt + 1) & "/"
                     Case "cd"
                         Loc_Url = Loc_Url & sRest.Trim("/"c) & "/"
                     Case "lcd"
